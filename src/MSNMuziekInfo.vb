@@ -1,0 +1,52 @@
+Public Class MSNMuziekInfo
+    Private Const WM_COPYDATA As Short = &H4A
+    Private Structure COPYDATASTRUCT
+        Dim dwData As Integer
+        Dim cbData As Integer
+        Dim lpData As Integer
+    End Structure
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal Hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+    Private Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
+    Private Declare Function FindWindowEx Lib "user32" Alias "FindWindowExA" (ByVal hWnd1 As Integer, ByVal hWnd2 As Integer, ByVal lpsz1 As String, ByVal lpsz2 As String) As Integer
+    Public Function VarPtr(ByVal o As Object) As Integer
+        Dim h As System.Runtime.InteropServices.GCHandle = System.Runtime.InteropServices.GCHandle.Alloc(o, Runtime.InteropServices.GCHandleType.Pinned)
+        Dim rv As Integer = h.AddrOfPinnedObject.ToInt32
+        h.Free()
+        Return rv
+    End Function
+    Public Sub wisMuziekInfo()
+        ' Empty fields with the show flag off clear the displayed track.
+        StuurInfo("", "", "", Nothing, "{0} - {1}", False)
+    End Sub
+    Public Sub ZetMuziekInfo(ByRef artiest As String, ByRef titel As String)
+        StuurInfo(artiest, titel, "")
+    End Sub
+    Private Sub StuurInfo(ByRef r_sArtiest As String, ByRef r_sTitel As String, ByRef r_sAlbum As String, Optional ByRef r_sWMContentID As String = Nothing, Optional ByRef r_sFormat As String = "{0} - {1}", Optional ByRef r_bShow As Boolean = True)
+        Dim hwndMsgrUIManager As Integer
+        Dim hwndWMP As Integer
+        Dim cds As COPYDATASTRUCT
+        Dim str As String
+
+
+        ' VB has no escape sequences, so each "\0" is a literal backslash-zero separator, and only
+        ' the final vbNullChar is a real null. CInt(True) is -1, so Abs yields 1 to show and 0 to
+        ' hide.
+        str = "\0Music\0" & Math.Abs(CInt(r_bShow)) & "\0" & r_sFormat & "\0" & r_sArtiest & "\0" & r_sTitel & "\0\0" & r_sWMContentID & "\0" & vbNullChar
+
+        cds.dwData = &H547
+        cds.lpData = VarPtr(str)
+        ' NumChars * 2 
+        cds.cbData = Len(str) * 2
+
+        ' Sends to the first MsnMsgrUIManager window found. If none exists, FindWindowEx returns 0
+        ' and the loop ends without sending.
+        Do
+            hwndMsgrUIManager = FindWindowEx(0, hwndMsgrUIManager, "MsnMsgrUIManager", vbNullString)
+
+            If hwndMsgrUIManager > 0 Then
+                SendMessage(hwndMsgrUIManager, WM_COPYDATA, 0, VarPtr(cds))
+                Return
+            End If
+        Loop While hwndMsgrUIManager
+    End Sub
+End Class

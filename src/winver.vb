@@ -1,0 +1,44 @@
+Module winver
+    Public Function g(Optional ByVal buildnummer As Boolean = False, Optional ByVal alleenversie As Boolean = False) As String
+        Dim win As String
+        ' Major and minor only, e.g. "5.1" on XP. alleenversie returns just this.
+        Dim versie As String = Environment.OSVersion.Version.Major & "." & Environment.OSVersion.Version.Minor
+        Dim build As String = Environment.OSVersion.Version.Build
+        If alleenversie Then
+            Return versie
+        End If
+        Select Case Environment.OSVersion.Platform
+            Case PlatformID.Win32Windows
+                Select Case versie
+                    Case "4.0"
+                        win = "Windows 95"
+                    Case "4.1"
+                        If build = "2222" Then
+                            win = "Windows 98 SE"
+                        Else
+                            win = "Windows 98"
+                        End If
+                    Case "4.9"
+                        win = "Windows ME"
+                    Case Else
+                        win = "Windows 9x (" & versie & ")"
+                End Select
+            ' NT versions other than 5.0–5.2 leave win as Nothing, so the result is empty, or a
+            ' space followed by the build number.
+            Case PlatformID.Win32NT
+                Select Case versie
+                    Case "5.0"
+                        win = "Windows 2000"
+                    Case "5.1"
+                        win = "Windows XP"
+                    Case "5.2"
+                        win = "Windows 2003"
+                End Select
+        End Select
+        If buildnummer Then
+            Return win & " " & build
+        Else
+            Return win
+        End If
+    End Function
+End Module
