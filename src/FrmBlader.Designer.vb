@@ -16,9 +16,9 @@ Partial Class FrmBlader
 
     Friend WithEvents cmbLocatie As System.Windows.Forms.ComboBox
     Friend WithEvents lblOpenen As System.Windows.Forms.Label
-    Friend WithEvents bb As MicroSE.Controls.Bladerbox
-    Friend WithEvents knpOpenen As MicroSE.Controls.Button
-    Friend WithEvents knpAnnuleren As MicroSE.Controls.Button
+    Friend WithEvents bb As BeldeRex.Controls.Bladerbox
+    Friend WithEvents knpOpenen As BeldeRex.Controls.Button
+    Friend WithEvents knpAnnuleren As BeldeRex.Controls.Button
     Friend WithEvents lnlRENVOBEX As System.Windows.Forms.LinkLabel
     Friend WithEvents tbbOmhoog As System.Windows.Forms.ToolBarButton
     Friend WithEvents txtOpen As System.Windows.Forms.TextBox
@@ -39,11 +39,11 @@ Partial Class FrmBlader
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
 		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(FrmBlader))
-		Me.bb = New MicroSE.Controls.Bladerbox
+		Me.bb = New BeldeRex.Controls.Bladerbox
 		Me.cmbLocatie = New System.Windows.Forms.ComboBox
 		Me.lblOpenen = New System.Windows.Forms.Label
-		Me.knpOpenen = New MicroSE.Controls.Button
-		Me.knpAnnuleren = New MicroSE.Controls.Button
+		Me.knpOpenen = New BeldeRex.Controls.Button
+		Me.knpAnnuleren = New BeldeRex.Controls.Button
 		Me.lnlRENVOBEX = New System.Windows.Forms.LinkLabel
 		Me.txtOpen = New System.Windows.Forms.TextBox
 		Me.lblOpen = New System.Windows.Forms.Label
@@ -61,7 +61,7 @@ Partial Class FrmBlader
 		'
 		'bb
 		'
-		Me.bb.Activering = MicroSE.Controls.Bladerbox.ItemActivering.MuisDubbelClick
+		Me.bb.Activering = BeldeRex.Controls.Bladerbox.ItemActivering.MuisDubbelClick
 		Me.bb.Anchor = (System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)
 		Me.bb.Filter = New String() {"*.mp3"}
 		Me.bb.Location = New System.Drawing.Point(0, 25)

@@ -1,10 +1,10 @@
-Imports MicroSE.Controls
+Imports BeldeRex.Controls
 Partial Public Class FrmBlader
     Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Shared language object; its NieuwBestand event triggers a relabel.
     ''' </summary>
-    Private WithEvents tl As MicroSE.Taal.CLSTaal = Systeem.tl
+    Private WithEvents tl As BeldeRex.Taal.CLSTaal = Systeem.tl
 #Region " Windows Form Designer generated code "
 
     Public Sub New()

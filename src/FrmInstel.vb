@@ -36,7 +36,7 @@ Public Class FrmInstel
     Private Sub knpWReg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpWReg.Click
         ' Button2 makes No the default for this irreversible wipe.
         If MessageBox.Show(tl.Waarde("winst", "%nl", vbCrLf), "BeldeRex Player.RENVOBEX", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
-            reg.type = regtypes.HklmTalsaToRENVOBEX
+            reg.type = regtypes.LocalMachine
             reg.WisInstelling(msepl, "", "", False)
         End If
     End Sub
@@ -47,13 +47,14 @@ Public Class FrmInstel
         Chksi.Checked = si
         CheckMSEL()
         chkBKoppel.Checked = reg.isgeregistreerd(".MSEPL", "BeldeRex.Playlist")
+        reg.type = regtypes.HklmClasses
         ' A "renvobex_back" value under the AudioCD command key is taken to mean CD linking is on.
         If Not reg.InstellingOpenen("AudioCD\shell\play\command", "renvobex_back", "") = "" Then
             chkKCD.Checked = True
         Else : chkKCD.Checked = False
         End If
         ' When no value is stored, minimize-to-tray defaults to on.
-        msi = reg.InstellingOpenen(regtypes.HklmTalsaToRENVOBEX, msepl, "msi", "True")
+        msi = reg.InstellingOpenen(regtypes.LocalMachine, msepl, "msi", "True")
         If si Then
             Chkmsi.Checked = msi
         Else : Chkmsi.Enabled = False
@@ -90,10 +91,10 @@ Public Class FrmInstel
     End Sub
 
     Private Sub CheckMSEL()
-        reg.type = regtypes.HklmTalsaToRENVOBEX
+        reg.type = regtypes.LocalMachine
         ' A missing value comes back as Nothing, which VB also treats as equal to "".
         Dim huidigpad As String = reg.InstellingOpenen(mserl, "PlayerRENVOBEX", Nothing)
-        reg.type = regtypes.HkcuClassesMSEL
+        reg.type = regtypes.CurrentUser
         ' The loader group is only enabled when the loader is registered. If it points at another
         ' executable, the user is offered to repoint it here.
         If Not reg.InstellingOpenen(mserg, "Lader.RENVOBEX", "") = "" Then
@@ -102,7 +103,7 @@ Public Class FrmInstel
                 knpMSELWis.Enabled = False
             ElseIf huidigpad <> locatie Then
                 If MessageBox.Show(tl.Waarde("mselif", "%p", "BeldeRex Player.RENVOBEX", "%l", "BeldeRex Lader.RENVOBEX", "%nl", vbCrLf), "BeldeRex Lader.RENVOBEX", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
-                    reg.type = regtypes.HklmTalsaToRENVOBEX
+                    reg.type = regtypes.LocalMachine
                     reg.InstellingOpslaan(mserl, "PlayerRENVOBEX", Application.ExecutablePath)
                 End If
             End If
@@ -110,14 +111,14 @@ Public Class FrmInstel
     End Sub
 
     Private Sub knpMSELOpslaan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpMSELOpslaan.Click
-        reg.type = regtypes.HklmTalsaToRENVOBEX
+        reg.type = regtypes.LocalMachine
         reg.InstellingOpslaan(mserl, "PlayerRENVOBEX", Application.ExecutablePath)
         MessageBox.Show(tl.Waarde("dpiudlo", "%p", "BeldeRex Player.RENVOBEX", "%l", "BeldeRex Lader.RENVOBEX"), "BeldeRex Player.RENVOBEX", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         knpMSELWis.Enabled = True
     End Sub
 
     Private Sub knpMSELWis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpMSELWis.Click
-        reg.type = regtypes.HklmTalsaToRENVOBEX
+        reg.type = regtypes.LocalMachine
         reg.WisInstelling(mserl, "", "PlayerRENVOBEX", False)
         MessageBox.Show(tl.Waarde("dpiudlv", "%p", "BeldeRex Player.RENVOBEX", "%l", "BeldeRex Lader.RENVOBEX"), "BeldeRex Player.RENVOBEX", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         knpMSELWis.Enabled = False
@@ -133,7 +134,7 @@ Public Class FrmInstel
                 frewb.Close()
             Finally
                 Try
-                    reg.type = regtypes.HklmTalsaToRENVOBEX
+                    reg.type = regtypes.LocalMachine
                     reg.WisInstelling(msepl & "\Klein", "", "", False)
                 Catch
                 End Try
@@ -150,7 +151,7 @@ Public Class FrmInstel
             If koppel Then
                 ' The executable path and %1 are quoted so that paths containing spaces reach the
                 ' player as single arguments.
-                reg.bestandstype(".MSEPL", "BeldeRex.Playlist", "BeldeRex Playlist Bestand", Application.StartupPath & "\msepl.ico", cm & Application.ExecutablePath & cm & " " & cm & "%1" & cm)
+                reg.bestandstype(".MSEPL", "BeldeRex.Playlist", "BeldeRex Playlist Bestand", IO.Path.Combine(Application.StartupPath, "msepl.ico"), cm & Application.ExecutablePath & cm & " " & cm & "%1" & cm)
             Else
                 reg.wisbestand(".MSEPL", "BeldeRex.Playlist")
             End If
@@ -187,7 +188,7 @@ Public Class FrmInstel
 
     Private Sub knpwURL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpwURL.Click
         If MessageBox.Show(tl.Waarde("wisurlg"), "BeldeRex Player.RENVOBEX", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            Dim bp As String = AppPad() & "\ges.renvobex"
+            Dim bp As String = IO.Path.Combine(AppPad(), "ges.renvobex")
             If System.IO.File.Exists(bp) Then Kill(bp)
         End If
     End Sub
@@ -214,7 +215,7 @@ Public Class FrmInstel
     Private Sub TaalToepassen()
         Try
             ' If loading fails, the previous tl stays in use.
-            tl = New BeldeRex.Taal.CLSTaal(AppPad() & "\Talen\" & cmbTalen.Text & ".csv", AppPad)
+            tl = New BeldeRex.Taal.CLSTaal(IO.Path.Combine(AppPad(), "Talen", cmbTalen.Text & ".csv"), AppPad)
             ZetTaal()
         Catch ex As Exception
         End Try
@@ -260,7 +261,7 @@ Public Class FrmInstel
         End If
         If vtl = True Then
             ' This sets the application-wide language, not the dialog's own tl.
-            Systeem.tl.Bestand = AppPad() & "\Talen\" & cmbTalen.Text & ".csv"
+            Systeem.tl.Bestand = IO.Path.Combine(AppPad(), "Talen", cmbTalen.Text & ".csv")
         End If
         Me.DialogResult = DialogResult.OK
     End Sub

@@ -9,7 +9,7 @@ Public Class FrmKPlayer
     Private mseplk As String = msepl & "\Klein"
     Friend ev As Boolean = False
 
-    Private WithEvents tl As MicroSE.Taal.CLSTaal
+    Private WithEvents tl As BeldeRex.Taal.CLSTaal
 
     Public Sub New()
         MyBase.New()
@@ -20,8 +20,8 @@ Public Class FrmKPlayer
     End Sub
 
     Private Sub insops()
-        Dim r As New MicroSE.Register.klsSReg()
-        r.type = MicroSE.Register.regtypes.LocalMachine
+        Dim r As New BeldeRex.Register.klsSReg()
+        r.type = BeldeRex.Register.regtypes.LocalMachine
 
         'OPSLAAN TIJDRESTERTGESPEELD
         r.InstellingOpslaan(mseplk, "tijdres", CStr(tijdres))
@@ -41,8 +41,8 @@ Public Class FrmKPlayer
     ''' hidden.
     ''' </summary>
     Private Sub insopen()
-        Dim r As New MicroSE.Register.klsSReg()
-        r.type = MicroSE.Register.regtypes.LocalMachine
+        Dim r As New BeldeRex.Register.klsSReg()
+        r.type = BeldeRex.Register.regtypes.LocalMachine
 
         'OPEN XY
         Me.x = CInt(r.InstellingOpenen(mseplk, "x", Me.Location.X))

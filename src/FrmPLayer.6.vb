@@ -207,10 +207,10 @@ Partial Public Class FrmPLayer
             If Systeem.ewb = True Then
                 Systeem.frewb.Close()
             End If
-            ' The folder shown at exit is written to HKCU, and Form1_Load reopens it at the next
+            ' The folder shown at exit is written where Laadregister reads it, and Form1_Load reopens it at the next
             ' start.
             Systeem.hp = DMap.Path
-            Systeem.reg.type = BeldeRex.Register.regtypes.HKCU
+            Systeem.reg.type = BeldeRex.Register.regtypes.LocalMachine
             Systeem.reg.InstellingOpslaan(Systeem.msepl, "hp", Systeem.hp)
         Else
             e.Cancel = True
@@ -311,12 +311,12 @@ Partial Public Class FrmPLayer
     End Sub
     Private Sub FBestand_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FBestand.SelectedIndexChanged
         If disc = False Then
-            ' Path ends in "\" only at a drive root. For example, "C:\" gives "C:\a.mp3", while
+            ' Path ends in a separator only at a drive root. For example, "C:\" gives "C:\a.mp3", while
             ' "C:\Muziek" gives "C:\Muziek\a.mp3".
-            If Microsoft.VisualBasic.Right(FBestand.Path, 1) = "\" Then
+            If Microsoft.VisualBasic.Right(FBestand.Path, 1) = IO.Path.DirectorySeparatorChar Then
                 TxtOpen.Text = FBestand.Path & FBestand.FileName
             Else
-                TxtOpen.Text = FBestand.Path & "\" & FBestand.FileName
+                TxtOpen.Text = FBestand.Path & IO.Path.DirectorySeparatorChar & FBestand.FileName
             End If
         End If
         If Me.FBestand.SelectedIndex = -1 Then
@@ -345,10 +345,10 @@ Partial Public Class FrmPLayer
         ' With no selection, tt is -1 and nothing is added.
         tt = Me.FBestand.SelectedItems.Count - 1
         For tt2 = 0 To tt
-            If Microsoft.VisualBasic.Right(FBestand.Path, 1) = "\" Then
+            If Microsoft.VisualBasic.Right(FBestand.Path, 1) = IO.Path.DirectorySeparatorChar Then
                 LBP.Items.Add(FBestand.Path & FBestand.SelectedItems.Item(tt2))
             Else
-                LBP.Items.Add(FBestand.Path & "\" & FBestand.SelectedItems.Item(tt2))
+                LBP.Items.Add(FBestand.Path & IO.Path.DirectorySeparatorChar & FBestand.SelectedItems.Item(tt2))
             End If
         Next
         LBP_SelectedIndexChanged(sender, New System.EventArgs)
@@ -379,10 +379,10 @@ Partial Public Class FrmPLayer
                     ' Text that still says the CD is playing is replaced by the selected file's
                     ' path, or cleared when no file is selected.
                     If FBestand.SelectedIndex <> -1 AndAlso TxtOpen.Text = Tl.Waarde("cdspeel") Then
-                        If Microsoft.VisualBasic.Right(FBestand.Path, 1) = "\" Then
+                        If Microsoft.VisualBasic.Right(FBestand.Path, 1) = IO.Path.DirectorySeparatorChar Then
                             TxtOpen.Text = FBestand.Path & FBestand.FileName
                         Else
-                            TxtOpen.Text = FBestand.Path & "\" & FBestand.FileName
+                            TxtOpen.Text = FBestand.Path & IO.Path.DirectorySeparatorChar & FBestand.FileName
                         End If
                     ElseIf TxtOpen.Text = Tl.Waarde("cdspeel") Then
                         TxtOpen.Text = ""
@@ -467,8 +467,8 @@ Partial Public Class FrmPLayer
         Else
             ctmNvw.Enabled = True
         End If
-        Systeem.reg.type = BeldeRex.Register.regtypes.HKCU
-        If Systeem.reg.InstellingOpenen("mserk\Systeem", "Geopend", "Nee") = "Ja" AndAlso Systeem.ewb = False Then
+        Systeem.reg.type = BeldeRex.Register.regtypes.LocalMachine
+        If Systeem.reg.InstellingOpenen(mserk & "\Systeem", "Geopend", "Nee") = "Ja" AndAlso Systeem.ewb = False Then
             mnWerkbalk.Enabled = False
             mnWerkbalk.Checked = False
         Else

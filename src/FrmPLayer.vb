@@ -1,5 +1,5 @@
 Option Strict Off
-Imports MicroSE
+Imports BeldeRex
 Imports Microsoft.VisualBasic.Compatibility
 Imports System.Threading
 Imports microsoft.win32
@@ -80,12 +80,12 @@ Partial Public Class FrmPLayer
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
     Friend WithEvents TCVerkenCD As System.Windows.Forms.TabControl
     Friend WithEvents TbBVol As System.Windows.Forms.ToolBarButton
-    Friend WithEvents knpOpen As MicroSE.Controls.Button
+    Friend WithEvents knpOpen As BeldeRex.Controls.Button
     Friend WithEvents TBVerken As System.Windows.Forms.TabPage
     Friend WithEvents TBCD As System.Windows.Forms.TabPage
     Friend WithEvents LstPL As System.Windows.Forms.ListBox
     Friend WithEvents CmBCD As System.Windows.Forms.ComboBox
-    Friend WithEvents knpUitwerpen As MicroSE.Controls.Button
+    Friend WithEvents knpUitwerpen As BeldeRex.Controls.Button
     Friend WithEvents ChkCDSpeler As System.Windows.Forms.CheckBox
     Friend WithEvents ctmnnBar0003 As System.Windows.Forms.MenuItem
     Friend WithEvents ctmVorige As System.Windows.Forms.MenuItem
@@ -112,8 +112,8 @@ Partial Public Class FrmPLayer
     Friend WithEvents Timer3 As System.Windows.Forms.Timer
     Friend WithEvents knpCDHerladen As System.Windows.Forms.Button
     Friend WithEvents ImTB As System.Windows.Forms.ImageList
-    Friend WithEvents knpToevoegen As MicroSE.Controls.Button
-    Friend WithEvents KnpOpen2 As MicroSE.Controls.Button
+    Friend WithEvents knpToevoegen As BeldeRex.Controls.Button
+    Friend WithEvents KnpOpen2 As BeldeRex.Controls.Button
     Friend WithEvents lblSt As System.Windows.Forms.Label
     Friend WithEvents mnWerkbalk As System.Windows.Forms.MenuItem
     Friend WithEvents mnWVideo As System.Windows.Forms.MenuItem

@@ -488,9 +488,9 @@ Partial Public Class FrmPLayer
         Static best As String
         If best = wmp.URL Then Exit Sub
         best = wmp.URL
-        ' A colon as second character means a drive path such as "C:\...". URLs typed in TxtOpen
+        ' A rooted path is a local file such as "C:\..." or "/...". URLs typed in TxtOpen
         ' never open the video window here.
-        If Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Left(TxtOpen.Text, 2), 1) = ":" Then
+        If IO.Path.IsPathRooted(TxtOpen.Text) Then
             Dim ext As String
             ext = LCase(Microsoft.VisualBasic.Right(TxtOpen.Text, 3))
             If ext = "mpg" OrElse ext = "avi" OrElse ext = "wmv" Then
@@ -517,13 +517,13 @@ Partial Public Class FrmPLayer
     End Sub
 
     Private Sub mnHHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnHHelp.Click
-        Help.ShowHelp(Me, Application.StartupPath & "\PlayerRENVOBEX.chm")
+        Help.ShowHelp(Me, IO.Path.Combine(Application.StartupPath, "PlayerRENVOBEX.chm"))
     End Sub
 
     Private Sub MnHelp_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnHelp.Popup
 
         ' Help is only offered when the help file sits next to the executable.
-        If File.Exists(Application.StartupPath & "\PlayerRENVOBEX.chm") Then
+        If File.Exists(IO.Path.Combine(Application.StartupPath, "PlayerRENVOBEX.chm")) Then
             mnHHelp.Enabled = True
         Else
             mnHHelp.Enabled = False

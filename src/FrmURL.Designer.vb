@@ -14,11 +14,11 @@ Partial Class FrmURL
     End Sub
     Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
     Friend WithEvents lblInfo As System.Windows.Forms.Label
-    Friend WithEvents cmbURL As MicroSE.Controls.Combobox
+    Friend WithEvents cmbURL As BeldeRex.Controls.Combobox
     Friend WithEvents lblOpenen As System.Windows.Forms.Label
-    Friend WithEvents knpBladeren As MicroSE.Controls.Button
-    Friend WithEvents knpAnnuleren As MicroSE.Controls.Button
-    Friend WithEvents knpOK As MicroSE.Controls.Button
+    Friend WithEvents knpBladeren As BeldeRex.Controls.Button
+    Friend WithEvents knpAnnuleren As BeldeRex.Controls.Button
+    Friend WithEvents knpOK As BeldeRex.Controls.Button
     Friend WithEvents ctmInet As System.Windows.Forms.ContextMenu
     Friend WithEvents ctmcmbwis As System.Windows.Forms.MenuItem
     Friend WithEvents mnPlak As System.Windows.Forms.MenuItem
@@ -39,7 +39,7 @@ Partial Class FrmURL
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(FrmURL))
         Me.PictureBox3 = New System.Windows.Forms.PictureBox
         Me.lblInfo = New System.Windows.Forms.Label
-        Me.cmbURL = New MicroSE.Controls.Combobox
+        Me.cmbURL = New BeldeRex.Controls.Combobox
         Me.ctmInet = New System.Windows.Forms.ContextMenu
         Me.mnKnippen = New System.Windows.Forms.MenuItem
         Me.mnKopiëren = New System.Windows.Forms.MenuItem
@@ -48,9 +48,9 @@ Partial Class FrmURL
         Me.ctmcmbwis = New System.Windows.Forms.MenuItem
         Me.mnWGeheugen = New System.Windows.Forms.MenuItem
         Me.lblOpenen = New System.Windows.Forms.Label
-        Me.knpBladeren = New MicroSE.Controls.Button
-        Me.knpAnnuleren = New MicroSE.Controls.Button
-        Me.knpOK = New MicroSE.Controls.Button
+        Me.knpBladeren = New BeldeRex.Controls.Button
+        Me.knpAnnuleren = New BeldeRex.Controls.Button
+        Me.knpOK = New BeldeRex.Controls.Button
         Me.LnlMicroSE = New System.Windows.Forms.LinkLabel
         Me.OFD = New System.Windows.Forms.OpenFileDialog
         Me.SuspendLayout()

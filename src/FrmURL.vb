@@ -2,7 +2,7 @@ Public Class FrmURL
     Public Shared Function OpenURL(ByVal hoofdform As IWin32Window) As String
         Try
             Dim frURL As New FrmURL
-            Dim pad As String = Systeem.AppPad() & "\ges.renvobex"
+            Dim pad As String = IO.Path.Combine(Systeem.AppPad(), "ges.renvobex")
             If IO.File.Exists(pad) Then
                 ' The history is read one line per entry, using file number 1.
                 FileOpen(1, pad, OpenMode.Input)
@@ -34,11 +34,11 @@ Public Class FrmURL
     End Function
 
     Private Sub cmbURL_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbURL.TextChanged
-        ' A second character of ":" marks a drive path such as "C:\x.MP3"; such paths need an
+        ' A rooted path marks a local file such as "C:\x.MP3"; such paths need an
         ' extension from the browse filter, so "mp3" passes and "C:\x.txt" keeps OK disabled. Any
         ' other non-empty text, such as a web address, enables OK.
-        If (Right(Left(cmbURL.Text, 2), 1) = ":") Then
-            Dim Vorm As String = LCase(Right(cmbURL.Text, 3))
+        If IO.Path.IsPathRooted(cmbURL.Text) Then
+            Dim Vorm As String = LCase(Microsoft.VisualBasic.Right(cmbURL.Text, 3))
             If Vorm = "mp3" OrElse Vorm = "wma" OrElse Vorm = "wav" OrElse Vorm = "mid" OrElse Vorm = "mpg" OrElse Vorm = "avi" OrElse Vorm = "wmv" Then
                 knpOK.Enabled = True
             Else
@@ -83,7 +83,7 @@ Public Class FrmURL
 
     Private Sub mnWGeheugen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnWGeheugen.Click
         If MessageBox.Show(tl.Waarde("wisurlg"), "MicroSE Player.RENVOBEX", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-            Dim pad As String = Application.StartupPath & "\ges.renvobex"
+            Dim pad As String = IO.Path.Combine(Application.StartupPath, "ges.renvobex")
             Kill(pad)
             cmbURL.Items.Clear()
         End If
@@ -138,7 +138,7 @@ Public Class FrmURL
     End Sub
 
 #Region " Taal Verandering "
-    Private WithEvents tl As MicroSE.Taal.CLSTaal = Systeem.tl
+    Private WithEvents tl As BeldeRex.Taal.CLSTaal = Systeem.tl
 
     ''' <summary>
     ''' This re-applies the texts so an open dialog follows a language change.

@@ -24,9 +24,9 @@ Public Class FrmVeranderItem
     End Sub
     'Kijk na in het bestand aanwezig is.
     Private Function Controleer(ByVal bestand As String) As Boolean
-        ' The second character must be ":", so only drive-letter paths pass. Anything else reaches
+        ' Only rooted local paths pass. Anything else reaches
         ' the end of the function and returns False.
-        If Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Left(bestand, 2), 1) = ":" Then
+        If IO.Path.IsPathRooted(bestand) Then
             ' Only the last three characters are checked, case-insensitively, against the same
             ' types as the OFD filter.
             Select Case LCase(Microsoft.VisualBasic.Right(bestand, 3))

@@ -1,16 +1,16 @@
 Public Class MSNMuziekInfo
     Private Const WM_COPYDATA As Short = &H4A
     Private Structure COPYDATASTRUCT
-        Dim dwData As Integer
+        Dim dwData As IntPtr
         Dim cbData As Integer
-        Dim lpData As Integer
+        Dim lpData As IntPtr
     End Structure
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal Hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Private Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
-    Private Declare Function FindWindowEx Lib "user32" Alias "FindWindowExA" (ByVal hWnd1 As Integer, ByVal hWnd2 As Integer, ByVal lpsz1 As String, ByVal lpsz2 As String) As Integer
-    Public Function VarPtr(ByVal o As Object) As Integer
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal Hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
+    Private Declare Function FindWindow Lib "user32" Alias "FindWindowA" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpClassName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpWindowName As String) As IntPtr
+    Private Declare Function FindWindowEx Lib "user32" Alias "FindWindowExA" (ByVal hWnd1 As IntPtr, ByVal hWnd2 As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal lpsz1 As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpsz2 As String) As IntPtr
+    Public Function VarPtr(ByVal o As Object) As IntPtr
         Dim h As System.Runtime.InteropServices.GCHandle = System.Runtime.InteropServices.GCHandle.Alloc(o, Runtime.InteropServices.GCHandleType.Pinned)
-        Dim rv As Integer = h.AddrOfPinnedObject.ToInt32
+        Dim rv As IntPtr = h.AddrOfPinnedObject
         h.Free()
         Return rv
     End Function
@@ -22,8 +22,8 @@ Public Class MSNMuziekInfo
         StuurInfo(artiest, titel, "")
     End Sub
     Private Sub StuurInfo(ByRef r_sArtiest As String, ByRef r_sTitel As String, ByRef r_sAlbum As String, Optional ByRef r_sWMContentID As String = Nothing, Optional ByRef r_sFormat As String = "{0} - {1}", Optional ByRef r_bShow As Boolean = True)
-        Dim hwndMsgrUIManager As Integer
-        Dim hwndWMP As Integer
+        Dim hwndMsgrUIManager As IntPtr
+        Dim hwndWMP As IntPtr
         Dim cds As COPYDATASTRUCT
         Dim str As String
 
@@ -33,7 +33,7 @@ Public Class MSNMuziekInfo
         ' hide.
         str = "\0Music\0" & Math.Abs(CInt(r_bShow)) & "\0" & r_sFormat & "\0" & r_sArtiest & "\0" & r_sTitel & "\0\0" & r_sWMContentID & "\0" & vbNullChar
 
-        cds.dwData = &H547
+        cds.dwData = New IntPtr(&H547)
         cds.lpData = VarPtr(str)
         ' NumChars * 2 
         cds.cbData = Len(str) * 2
@@ -41,12 +41,12 @@ Public Class MSNMuziekInfo
         ' Sends to the first MsnMsgrUIManager window found. If none exists, FindWindowEx returns 0
         ' and the loop ends without sending.
         Do
-            hwndMsgrUIManager = FindWindowEx(0, hwndMsgrUIManager, "MsnMsgrUIManager", vbNullString)
+            hwndMsgrUIManager = FindWindowEx(IntPtr.Zero, hwndMsgrUIManager, "MsnMsgrUIManager", vbNullString)
 
-            If hwndMsgrUIManager > 0 Then
-                SendMessage(hwndMsgrUIManager, WM_COPYDATA, 0, VarPtr(cds))
+            If hwndMsgrUIManager <> IntPtr.Zero Then
+                SendMessage(hwndMsgrUIManager, WM_COPYDATA, IntPtr.Zero, VarPtr(cds))
                 Return
             End If
-        Loop While hwndMsgrUIManager
+        Loop While hwndMsgrUIManager <> IntPtr.Zero
     End Sub
 End Class

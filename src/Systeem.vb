@@ -30,10 +30,19 @@ Module Systeem
     Public bboxwt As Integer
     Public bboxpd As String
     ''' <summary>
-    ''' Named mutex shared by every copy. Main takes it with WaitOne(0), and this module field keeps
-    ''' it for the life of the process, so a second copy finds it already owned.
+    ''' File shared by every copy (a named mutex is local to one process under Mono). Main locks it
+    ''' with EersteKopie, and this module field keeps it for the life of the process, so a second
+    ''' copy finds it already locked.
     ''' </summary>
-    Private mtx As New System.Threading.Mutex(False, "TalsaTo")
+    Private mtx As New IO.FileStream(IO.Path.Combine(IO.Path.GetTempPath(), "TalsaTo"), IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite)
+    Private Function EersteKopie() As Boolean
+        Try
+            mtx.Lock(0, 1)
+            Return True
+        Catch ex As IO.IOException
+            Return False
+        End Try
+    End Function
     Public Function LC() As Boolean
         Dim i As String
         Try
@@ -54,7 +63,7 @@ Module Systeem
                         reg.type = regtypes.CurrentUser
                         reg.InstalleerNF(RENVOBEX, "Player.RENVOBEX", Application.ExecutablePath)
                         If i <> "" Then
-                            tl = New BeldeRex.Taal.CLSTaal(AppPad() & "\talen\" & i & ".csv", AppPad())
+                            tl = New BeldeRex.Taal.CLSTaal(IO.Path.Combine(AppPad(), "Talen", i & ".csv"), AppPad())
                             RegisterOpslaan()
                         End If
                     Finally
@@ -71,6 +80,7 @@ Module Systeem
                         reg.wisbestand(".MSEPL", "BeldeRex.Playlist")
                         ' Put back the AudioCD play command saved under renvobex_back, then remove
                         ' that backup. The read must come before the delete.
+                        reg.type = regtypes.HklmClasses
                         Dim InName As String = reg.InstellingOpenen(InstelPad, "renvobex_back", "")
                         reg.InstellingOpslaan(InstelPad, "", InName)
                         reg.WisInstelling(InstelPad, "", "renvobex_back", False)
@@ -79,7 +89,7 @@ Module Systeem
                     End Try
                 Case "/taal"
                     If i <> "" Then
-                        tl = New BeldeRex.Taal.CLSTaal(AppPad() & "\talen\" & i & ".csv", AppPad())
+                        tl = New BeldeRex.Taal.CLSTaal(IO.Path.Combine(AppPad(), "Talen", i & ".csv"), AppPad())
                         RegisterOpslaan()
                         ' True tells Main a language is already loaded, and the player then starts
                         ' normally.
@@ -163,11 +173,11 @@ Module Systeem
         ' The stored language, or Nederlands.csv, is loaded only when LC has not already loaded
         ' one.
         If Not (LC()) Then tl = New BeldeRex.Taal.CLSTaal( _
-                            reg.InstellingOpenen(regtypes.LocalMachine, msepl, "tl", AppPad() & "\Talen\Nederlands.csv"), _
+                            reg.InstellingOpenen(regtypes.LocalMachine, msepl, "tl", IO.Path.Combine(AppPad(), "Talen", "Nederlands.csv")), _
                             AppPad())
         ' Under a debugger the single-copy check is skipped.
         If Not System.Diagnostics.Debugger.IsAttached Then
-            If Not mtx.WaitOne(0, False) Then
+            If Not EersteKopie() Then
                 MessageBox.Show(tl.Waarde("prgstrt", "%p", Prog), Prog, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If

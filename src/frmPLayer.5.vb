@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Security.Cryptography
 Imports Microsoft.Win32
-Imports MicroSE
+Imports BeldeRex
 Partial Public Class FrmPLayer
     Inherits System.Windows.Forms.Form
     Private WithEvents frVC As FrmVC
@@ -27,9 +27,9 @@ Partial Public Class FrmPLayer
 
     Private Sub OpenBestand()
         Try
-            ' The second character is ":" only for a drive path, for example "C:\muziek\a.mp3".
+            ' A rooted path is a local file, for example "C:\muziek\a.mp3" or "/muziek/a.mp3".
             ' Anything else goes straight to the player without an extension check.
-            If Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Left(TxtOpen.Text, 2), 1) = ":" Then
+            If IO.Path.IsPathRooted(TxtOpen.Text) Then
                 ' Only the last three characters are compared, after lowering the case, so ".MP3"
                 ' passes and a four-letter extension such as "mpeg" is rejected.
                 Dim aa As String = LCase(Microsoft.VisualBasic.Right(TxtOpen.Text, 3))
@@ -274,7 +274,7 @@ Partial Public Class FrmPLayer
     Private Sub Openen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpOpen.Click
         ' If the text still names the selected list file, SIn follows the list. Otherwise
         ' VeranderMap marks that a path from outside the list is being opened.
-        If TxtOpen.Text = FBestand.Path & "\" & FBestand.FileName Then
+        If TxtOpen.Text = FBestand.Path & IO.Path.DirectorySeparatorChar & FBestand.FileName Then
             VeranderMap = False
             SIn = FBestand.SelectedIndex
         Else
@@ -345,7 +345,7 @@ Partial Public Class FrmPLayer
     End Sub
 
     Private Sub MnWeergave_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnWeergave.Popup
-        reg.type = MicroSE.Register.regtypes.HKLM
+        reg.type = BeldeRex.Register.regtypes.LocalMachine
         If reg.InstellingOpenen(mserk & "\Systeem", "Geopend", "Nee") = "Ja" And ewb = False Then
             Me.mnWEWB.Enabled = False
             Me.mnWEWB.Checked = False
