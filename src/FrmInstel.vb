@@ -252,16 +252,16 @@ Public Class FrmInstel
     Private Sub knpOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpOK.Click
         si = Chksi.Checked
         msi = Chkmsi.Checked
+        If vtl = True Then
+            ' This sets the application-wide language, not the dialog's own tl.
+            Systeem.tl.Bestand = IO.Path.Combine(AppPad(), "Talen", cmbTalen.Text & ".csv")
+        End If
         RegisterOpslaan()
         If vpl = True Then
             KoppelPlaylist(chkBKoppel.Checked)
         End If
         If vcd = True Then
             KoppelCD(chkKCD.Checked)
-        End If
-        If vtl = True Then
-            ' This sets the application-wide language, not the dialog's own tl.
-            Systeem.tl.Bestand = IO.Path.Combine(AppPad(), "Talen", cmbTalen.Text & ".csv")
         End If
         Me.DialogResult = DialogResult.OK
     End Sub

@@ -35,6 +35,7 @@ Partial Public Class FrmMiniPlayer
     Friend WithEvents TBBVerken As System.Windows.Forms.ToolBarButton
     Friend WithEvents TBBAB As System.Windows.Forms.ToolBarButton
     Friend WithEvents TBBGV As System.Windows.Forms.ToolBarButton
+    Friend WithEvents TBBKP As System.Windows.Forms.ToolBarButton
     Friend WithEvents pcbVol As System.Windows.Forms.PictureBox
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
@@ -57,6 +58,7 @@ Partial Public Class FrmMiniPlayer
         Me.TBBVerken = New System.Windows.Forms.ToolBarButton
         Me.TBBAB = New System.Windows.Forms.ToolBarButton
         Me.TBBGV = New System.Windows.Forms.ToolBarButton
+        Me.TBBKP = New System.Windows.Forms.ToolBarButton
         Me.pcbVol = New System.Windows.Forms.PictureBox
         CType(Me.TcbVol, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -127,7 +129,7 @@ Partial Public Class FrmMiniPlayer
         'tbspeler
         '
         Me.tbspeler.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
-        Me.tbspeler.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.TBBAfspelen, Me.TBBPauze, Me.TBBStop, Me.TBBSep, Me.TBBVorige, Me.TBBVolgende, Me.TBBSep2, Me.TBBVerken, Me.TBBAB, Me.TBBGV})
+        Me.tbspeler.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.TBBAfspelen, Me.TBBPauze, Me.TBBStop, Me.TBBSep, Me.TBBVorige, Me.TBBVolgende, Me.TBBSep2, Me.TBBVerken, Me.TBBAB, Me.TBBGV, Me.TBBKP})
         Me.tbspeler.Divider = False
         Me.tbspeler.Dock = System.Windows.Forms.DockStyle.None
         Me.tbspeler.DropDownArrows = True
@@ -196,6 +198,12 @@ Partial Public Class FrmMiniPlayer
         Me.TBBGV.ImageIndex = 11
         Me.TBBGV.Tag = "GV"
         Me.TBBGV.ToolTipText = "Groot Venster"
+        '
+        'TBBKP
+        '
+        Me.TBBKP.ImageIndex = 0
+        Me.TBBKP.Tag = "kp"
+        Me.TBBKP.ToolTipText = "Werkbalk"
         '
         'pcbVol
         '

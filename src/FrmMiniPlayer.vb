@@ -152,6 +152,7 @@ Partial Public Class FrmMiniPlayer
             TBBVerken.ToolTipText = tl.Waarde("verk")
             TBBGV.ToolTipText = .Waarde("gv") & " " & .Waarde("ven")
             TBBAB.ToolTipText = .Waarde("aba")
+            TBBKP.ToolTipText = .Waarde("werkb")
             TBBVorige.ToolTipText = .Waarde("vorg")
             TBBVolgende.ToolTipText = .Waarde("volg")
             ckbVideo.Text = .Waarde("vid")

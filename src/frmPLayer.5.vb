@@ -212,10 +212,10 @@ Partial Public Class FrmPLayer
             For n As Integer = 0 To wmp.cdromCollection.count - 1
                 CmBCD.Items.Add(wmp.cdromCollection.Item(n).driveSpecifier)
             Next
-            ' With no CD drive this throws, and the Catch leaves the list empty.
+            ' With no CD drive this throws, and the Catch shows the no-CD text in the track list.
             CmBCD.SelectedIndex = 0
         Catch
-
+            CDOpenen()
         End Try
     End Sub
 

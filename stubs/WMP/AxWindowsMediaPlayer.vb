@@ -203,7 +203,11 @@ Namespace AxWMPLib
             _media = _playlist.Item(i)
             _url = _media.sourceURL
             Invalidate()
-            If itemEvent Then RaiseEvent CurrentItemChange(Me, New _WMPOCXEvents_CurrentItemChangeEvent(_media))
+            If itemEvent Then
+                ' Like the real control, the item change is reported after the call that made it returns.
+                Dim m As WMPLib.WMPMedia = _media
+                BeginInvoke(New Action(Sub() If Not IsDisposed Then RaiseEvent CurrentItemChange(Me, New _WMPOCXEvents_CurrentItemChangeEvent(m))))
+            End If
             RaiseEvent MediaChange(Me, New _WMPOCXEvents_MediaChangeEvent(_media))
             If Not _media.Leesbaar Then
                 ZetState(WMPLib.WMPPlayState.wmppsUndefined)

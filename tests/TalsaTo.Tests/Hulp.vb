@@ -108,9 +108,21 @@ Public Module Hulp
     End Function
 
     ''' <summary>
+    ''' Wipes the player's stored settings, as on a machine where it never ran.
+    ''' </summary>
+    Public Sub VerseInstellingen()
+        Begin()
+        OpUI(Sub()
+                 Systeem.reg.type = BeldeRex.Register.regtypes.LocalMachine
+                 Systeem.reg.WisInstelling(Systeem.msepl, "", "", False)
+             End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Throws every window away without the closing question.
     ''' </summary>
     Public Sub Opruimen()
+        Begin()
         OpUI(Sub()
                  For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                      f.Dispose()
@@ -123,12 +135,14 @@ Public Module Hulp
     End Sub
 
     Public Function Veld(ByVal o As Object, ByVal naam As String) As Object
+        ' A WithEvents field is stored as _naam.
         Dim t As Type = o.GetType()
         Do
-            Dim v As FieldInfo = t.GetField(naam, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static)
+            Dim v As FieldInfo = If(t.GetField(naam, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public), t.GetField("_" & naam, BindingFlags.Instance Or BindingFlags.NonPublic))
             If v IsNot Nothing Then Return v.GetValue(o)
             t = t.BaseType
-        Loop
+        Loop While t IsNot Nothing
+        Throw New MissingFieldException(o.GetType().Name, naam)
     End Function
 
     ''' <summary>
