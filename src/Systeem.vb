@@ -64,6 +64,7 @@ Module Systeem
                         reg.InstalleerNF(RENVOBEX, "Player.RENVOBEX", Application.ExecutablePath)
                         If i <> "" Then
                             tl = New BeldeRex.Taal.CLSTaal(IO.Path.Combine(AppPad(), "Talen", i & ".csv"), AppPad())
+                            Laadregister()
                             RegisterOpslaan()
                         End If
                     Finally
@@ -82,7 +83,7 @@ Module Systeem
                         ' that backup. The read must come before the delete.
                         reg.type = regtypes.HklmClasses
                         Dim InName As String = reg.InstellingOpenen(InstelPad, "renvobex_back", "")
-                        reg.InstellingOpslaan(InstelPad, "", InName)
+                        If InName <> "" Then reg.InstellingOpslaan(InstelPad, "", InName)
                         reg.WisInstelling(InstelPad, "", "renvobex_back", False)
                     Finally
                         End
@@ -90,6 +91,7 @@ Module Systeem
                 Case "/taal"
                     If i <> "" Then
                         tl = New BeldeRex.Taal.CLSTaal(IO.Path.Combine(AppPad(), "Talen", i & ".csv"), AppPad())
+                        Laadregister()
                         RegisterOpslaan()
                         ' True tells Main a language is already loaded, and the player then starts
                         ' normally.
