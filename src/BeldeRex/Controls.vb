@@ -69,8 +69,6 @@ Namespace Global.BeldeRex.Controls
             End Set
         End Property
 
-        <System.ComponentModel.Browsable(False), _
-         System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
         Public Property Taal() As Global.BeldeRex.Taal.CLSTaal
             Get
                 Return _taal
@@ -112,24 +110,11 @@ Namespace Global.BeldeRex.Controls
             End If
         End Sub
 
-        Protected Overrides Sub OnFontChanged(ByVal e As System.EventArgs)
-            MyBase.OnFontChanged(e)
-            Invalidate()
-        End Sub
-
         ''' <summary>
         ''' Een ander taalbestand is geladen: de titel opnieuw tekenen.
         ''' </summary>
         Private Sub _taal_NieuwBestand(ByVal sender As Object, ByVal e As System.EventArgs) Handles _taal.NieuwBestand
             Invalidate()
-        End Sub
-
-        ''' <summary>
-        ''' Koppelt het gedeelde taalobject los, zodat het deze lijn niet vasthoudt.
-        ''' </summary>
-        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            If disposing Then _taal = Nothing
-            MyBase.Dispose(disposing)
         End Sub
 #End Region
 
@@ -162,7 +147,6 @@ Namespace Global.BeldeRex.Controls
 
 #Region " Variabelen "
         Private Const MapIndex As Integer = 0
-        Private Const BestandIndex As Integer = 1
         Private _pad As String = ""
         Private _filter() As String = New String() {"*"}
         Private _mapgroot As System.Drawing.Image
@@ -279,7 +263,6 @@ Namespace Global.BeldeRex.Controls
         ''' <summary>
         ''' De open map.
         ''' </summary>
-        <System.ComponentModel.Browsable(False)> _
         Public ReadOnly Property pad() As String
             Get
                 Return _pad
@@ -289,7 +272,6 @@ Namespace Global.BeldeRex.Controls
         ''' <summary>
         ''' True in de hoofdmap van het bestandssysteem of station: omhoog kan niet verder.
         ''' </summary>
-        <System.ComponentModel.Browsable(False)> _
         Public ReadOnly Property HoogsteNiveau() As Boolean
             Get
                 If _pad = "" Then Return True
@@ -297,7 +279,6 @@ Namespace Global.BeldeRex.Controls
             End Get
         End Property
 
-        <System.ComponentModel.Browsable(False)> _
         Public ReadOnly Property selectie() As Boolean
             Get
                 Return SelectedItems.Count > 0
@@ -375,7 +356,7 @@ Namespace Global.BeldeRex.Controls
             For Each b As String In bestanden
                 Dim naam As String = IO.Path.GetFileName(b)
                 If PastOpFilter(naam) Then
-                    Dim it As New System.Windows.Forms.ListViewItem(naam, BestandIndex)
+                    Dim it As New System.Windows.Forms.ListViewItem(naam)
                     it.Tag = IO.Path.Combine(_pad, naam)
                     Items.Add(it)
                 End If
@@ -392,43 +373,14 @@ Namespace Global.BeldeRex.Controls
         End Function
 
         ''' <summary>
-        ''' Vult de beeldlijsten: plaats 0 het mapicoon (eigen tekening als er geen is), plaats 1
-        ''' het bestandsicoon.
+        ''' Vult de beeldlijsten met het mapicoon; bestanden krijgen geen icoon.
         ''' </summary>
         Private Sub VulIconen()
             ilKlein.Images.Clear()
             ilGroot.Images.Clear()
-            ilKlein.Images.Add(If(_mapklein, TekenIcoon(16, True)))
-            ilKlein.Images.Add(TekenIcoon(16, False))
-            ilGroot.Images.Add(If(_mapgroot, TekenIcoon(32, True)))
-            ilGroot.Images.Add(TekenIcoon(32, False))
-            If IsHandleCreated Then Invalidate(True)
+            If _mapklein IsNot Nothing Then ilKlein.Images.Add(_mapklein)
+            If _mapgroot IsNot Nothing Then ilGroot.Images.Add(_mapgroot)
         End Sub
-
-        ''' <summary>
-        ''' Eenvoudig icoon: een gele map of een wit blad.
-        ''' </summary>
-        Private Shared Function TekenIcoon(ByVal maat As Integer, ByVal map As Boolean) As System.Drawing.Bitmap
-            Dim bm As New System.Drawing.Bitmap(maat, maat)
-            Dim s As Single = maat / 16.0F
-            Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bm)
-                g.Clear(System.Drawing.Color.Transparent)
-                If map Then
-                    Using kwast As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(240, 200, 80))
-                        g.FillRectangle(kwast, 1 * s, 2 * s, 6 * s, 2 * s)
-                        g.FillRectangle(kwast, 1 * s, 4 * s, 14 * s, 10 * s)
-                    End Using
-                    g.DrawRectangle(System.Drawing.Pens.SaddleBrown, 1 * s, 4 * s, 14 * s - 1, 10 * s - 1)
-                Else
-                    g.FillRectangle(System.Drawing.Brushes.White, 3 * s, 1 * s, 10 * s, 14 * s)
-                    g.DrawRectangle(System.Drawing.Pens.DimGray, 3 * s, 1 * s, 10 * s - 1, 14 * s - 1)
-                    For r As Integer = 1 To 3
-                        g.DrawLine(System.Drawing.Pens.DimGray, 5 * s, (3 + r * 3) * s, 11 * s, (3 + r * 3) * s)
-                    Next
-                End If
-            End Using
-            Return bm
-        End Function
 
         Protected Overrides Sub OnItemActivate(ByVal e As System.EventArgs)
             MyBase.OnItemActivate(e)
@@ -438,14 +390,6 @@ Namespace Global.BeldeRex.Controls
         Protected Overrides Sub OnSelectedIndexChanged(ByVal e As System.EventArgs)
             MyBase.OnSelectedIndexChanged(e)
             If SelectedItems.Count > 0 Then RaiseEvent GeselecteerdItem(CStr(SelectedItems(0).Tag))
-        End Sub
-
-        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            If disposing Then
-                ilKlein.Dispose()
-                ilGroot.Dispose()
-            End If
-            MyBase.Dispose(disposing)
         End Sub
 #End Region
 
