@@ -541,7 +541,9 @@ Partial Public Class FrmPLayer
                 tstsm = LBP.SelectedIndex
                 If tstsm > 0 Then
                     LBP.Items.Insert(LBP.SelectedIndex - 1, LBP.SelectedItem)
-                    LBP.Items.RemoveAt(LBP.SelectedIndex)
+                    ' The original now sits one further down; Mono's ListBox does not move the
+                    ' selection along with it, so the saved index is used.
+                    LBP.Items.RemoveAt(tstsm + 1)
                     LBP.SelectedIndex = tstsm - 1
                 End If
             Case "Omlaag"

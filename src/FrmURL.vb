@@ -72,8 +72,9 @@ Public Class FrmURL
             mnKopiëren.Enabled = True
             mnKnippen.Enabled = True
         End If
-        ' Paste is enabled only while the clipboard holds text.
-        Dim Data As String = Clipboard.GetDataObject.GetData(DataFormats.Text, False)
+        ' Paste is enabled only while the clipboard holds text. GetText gives "" for an empty
+        ' clipboard, where Mono's GetDataObject gives Nothing.
+        Dim Data As String = Clipboard.GetText()
         If Data = "" Then
             mnPlak.Enabled = False
         Else

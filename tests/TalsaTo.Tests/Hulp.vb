@@ -11,6 +11,9 @@ Imports System.Threading
 Public Module Hulp
     Private ui As Control
     Private ReadOnly antwoorden As New List(Of KeyValuePair(Of String, Action(Of Form)))
+    ' Dialogs closed but not disposed by the program: Mono's finalizer would reach their disposed
+    ' owner when the tests unload, so Opruimen disposes them.
+    Private ReadOnly afgehandeld As New List(Of Form)
     Public ReadOnly Register As String = Path.Combine(Path.GetTempPath(), "talsato-test-" & Process.GetCurrentProcess().Id)
 
     ''' <summary>
@@ -76,6 +79,7 @@ Public Module Hulp
                 actie = antwoorden(i).Value
                 antwoorden.RemoveAt(i)
             End SyncLock
+            afgehandeld.Add(f)
             actie(f)
             Return
         Next
@@ -124,9 +128,10 @@ Public Module Hulp
     Public Sub Opruimen()
         Begin()
         OpUI(Sub()
-                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                 For Each f As Form In Application.OpenForms.Cast(Of Form)().Concat(afgehandeld).ToArray()
                      f.Dispose()
                  Next
+                 afgehandeld.Clear()
                  Systeem.ewb = False
              End Sub)
         SyncLock antwoorden
