@@ -207,10 +207,10 @@ Public Module Hulp
     End Function
 
     ''' <summary>
-    ''' The names of the top-level windows on the screen.
+    ''' The names of the windows on the screen, child windows (controls) too.
     ''' </summary>
     Public Function Vensters() As String
-        Dim info As New ProcessStartInfo("xwininfo", "-root -children") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim info As New ProcessStartInfo("xwininfo", "-root -tree") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Using p As Process = Process.Start(info)
             Return p.StandardOutput.ReadToEnd()
         End Using

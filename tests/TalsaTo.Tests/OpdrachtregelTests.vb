@@ -62,7 +62,7 @@ Public Class OpdrachtregelTests
         File.WriteAllLines(taal, {"# Proeftaal", "bes;Proefbesturing"})
         Dim p As Process = StartProgramma("/taal Proef", Eigen(r))
         Try
-            Assert.True(Wacht(Function() Boom().Contains("""&Proefbesturing"""), 30))
+            Assert.True(Wacht(Function() Vensters().Contains("""&Proefbesturing"""), 30))
             Dim instelling As String = "reg/LocalMachine/software/belderex/player.renvobex|"
             Assert.True(Wacht(Function() Waarden(r).Contains(instelling & "tl=" & taal), 30))
             Assert.Contains(instelling & "vw=True", Waarden(r))
@@ -203,14 +203,6 @@ Public Class OpdrachtregelTests
         If Not File.Exists(log) Then Return New String() {}
         Using s As New FileStream(log, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), t As New StreamReader(s)
             Return t.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
-        End Using
-    End Function
-
-    ''' <summary>Every X window with its name, child windows (controls) too.</summary>
-    Private Shared Function Boom() As String
-        Dim info As New ProcessStartInfo("xwininfo", "-root -tree") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Using p As Process = Process.Start(info)
-            Return p.StandardOutput.ReadToEnd()
         End Using
     End Function
 End Class
