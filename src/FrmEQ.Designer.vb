@@ -92,7 +92,7 @@ Partial Class FrmEQ
         Me.LblTijden.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.LblTijden.Location = New System.Drawing.Point(0, 117)
         Me.LblTijden.Name = "LblTijden"
-        Me.LblTijden.Size = New System.Drawing.Size(250, 13)
+        Me.LblTijden.Size = New System.Drawing.Size(250, 16)
         Me.LblTijden.TabIndex = 4
         '
         'TmWmp

@@ -48,8 +48,9 @@ Public Class FrmInstel
         CheckMSEL()
         chkBKoppel.Checked = reg.isgeregistreerd(".MSEPL", "BeldeRex.Playlist")
         reg.type = regtypes.HklmClasses
-        ' A "renvobex_back" value under the AudioCD command key is taken to mean CD linking is on.
-        If Not reg.InstellingOpenen("AudioCD\shell\play\command", "renvobex_back", "") = "" Then
+        ' A "renvobex_back" value under the AudioCD command key, an empty one too, means CD
+        ' linking is on.
+        If reg.InstellingOpenen("AudioCD\shell\play\command", "renvobex_back", Nothing) IsNot Nothing Then
             chkKCD.Checked = True
         Else : chkKCD.Checked = False
         End If
@@ -126,12 +127,15 @@ Public Class FrmInstel
 
     ''' <summary>
     ''' The Finally block makes the restart happen even if closing frewb throws. A failure to delete
-    ''' the "\Klein" settings is ignored. A new process is started before this thread exits.
+    ''' the "\Klein" settings is ignored. A new process is started before this one ends with End
+    ''' (Mono's Application.ExitThread would only end the dialog's message loop).
     ''' </summary>
     Private Sub knpRWB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpRWB.Click
         If MessageBox.Show(tl.Waarde("herswb"), "BeldeRex Player.RENVOBEX", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             Try
                 frewb.Close()
+            Catch
+                ' The toolbar was not open.
             Finally
                 Try
                     reg.type = regtypes.LocalMachine
@@ -140,7 +144,7 @@ Public Class FrmInstel
                 End Try
                 frepl.Hide()
                 Process.Start(Application.ExecutablePath)
-                Application.ExitThread()
+                End
             End Try
         End If
     End Sub

@@ -325,7 +325,7 @@ Partial Public Class FrmPLayer
         '
         Me.lblTijd.Location = New System.Drawing.Point(248, 74)
         Me.lblTijd.Name = "lblTijd"
-        Me.lblTijd.Size = New System.Drawing.Size(60, 12)
+        Me.lblTijd.Size = New System.Drawing.Size(60, 16)
         Me.lblTijd.TabIndex = 7
         Me.lblTijd.Text = "00:00"
         Me.lblTijd.TextAlign = System.Drawing.ContentAlignment.TopCenter

@@ -199,6 +199,8 @@ Partial Public Class FrmPLayer
         ' When kv is True, the program closes without asking.
         If kv = True OrElse MessageBox.Show(Me, Tl.Waarde("wafs", "%p", "BeldeRex Player.RENVOBEX"), "BeldeRex Player.RENVOBEX - " & Tl.Waarde("afs"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
             msn.wisMuziekInfo()
+            ' The tray icon goes now, while the window system is still there for it.
+            SluitNicon()
             ' The timers are stopped before anything is saved, so Timer2_Tick cannot start another
             ' track during shutdown.
             Timer1.Stop()
@@ -401,6 +403,8 @@ Partial Public Class FrmPLayer
     Private Sub LstPL_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LstPL.DoubleClick
         Try
             If disc = True Then
+                ' The track comes from the drive shown, which need not be the one playing.
+                wmp.currentPlaylist = wmp.cdromCollection.Item(CmBCD.SelectedIndex).Playlist
                 wmp.Ctlcontrols.playItem(wmp.currentPlaylist.Item(LstPL.SelectedIndex))
             Else
                 ChkCDSpeler.Checked = True
@@ -516,6 +520,8 @@ Partial Public Class FrmPLayer
                 End Try
             Case "Nieuw"
                 LBP.Items.Clear()
+                ' No entry is left, so Timer3 turns previous and next off.
+                SinPL = -1
             Case "Open"
                 ofn.Filter = "BeldeRex Playlist (*.MSEPL)|*.msepl"
                 ofn.Title = Tl.Waarde("oppl")
@@ -524,7 +530,7 @@ Partial Public Class FrmPLayer
                 End If
             Case "Opslaan"
                 Dim tsb As Integer
-                sfd.Filter = "BeldeRex Playlist (*.MSEPL)|*.MSEPL"
+                sfd.Filter = "BeldeRex Playlist (*.MSEPL)|*.msepl"
                 sfd.Title = Tl.Waarde("plops")
                 tsb = LBP.Items.Count - 1
                 If sfd.ShowDialog = DialogResult.OK Then

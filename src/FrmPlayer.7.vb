@@ -79,7 +79,8 @@ Partial Public Class FrmPLayer
             Else
                 volgende = False
                 ' The missing entry is removed before the question is asked, so it stays gone
-                ' whatever the answer.
+                ' whatever the answer. SinPL keeps pointing at the entry played before.
+                If LBP.SelectedIndex < SinPL Then SinPL -= 1
                 LBP.Items.Remove(LBP.SelectedItem)
                 Dim resultaat As DialogResult
                 resultaat = MessageBox.Show(tl.Waarde("gbng", "%nl", vbCrLf), "BeldeRex Player.RENVOBEX", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Error)
@@ -327,12 +328,15 @@ Partial Public Class FrmPLayer
     Private Sub mnEVerken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnEVerken.Click
         If Not mnEVerken.Checked Then
             frEV = New System.Windows.Forms.Form
-            frEV.Height = 240
-            frEV.Width = 335
+            ' The tab control with a margin of 5 around it.
+            frEV.ClientSize = New Size(TCVerkenCD.Width + 10, TCVerkenCD.Height + 10)
             frEV.Text = "BeldeRex Player.RENVOBEX (" & tl.Waarde("verk") & ")"
             frEV.MaximizeBox = False
             frEV.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
             frEV.Icon = Me.Icon
+            ' A hidden panel is made visible before it moves: Mono does not show a moved control
+            ' that is made visible afterwards.
+            Verkenner(False)
             frEV.Controls.Add(TCVerkenCD)
             ' vx is always stored as the X the panel has with the 25-pixel bar shown. frEV_Closing
             ' subtracts 25 again when the bar is off, so toggling the bar while the panel is
@@ -347,7 +351,6 @@ Partial Public Class FrmPLayer
             TCVerkenCD.Left = 5
             frEV.Show()
             mnEVerken.Checked = True
-            Verkenner(False)
         Else
             frEV.Close()
         End If
@@ -494,7 +497,9 @@ Partial Public Class FrmPLayer
             Dim ext As String
             ext = LCase(Microsoft.VisualBasic.Right(TxtOpen.Text, 3))
             If ext = "mpg" OrElse ext = "avi" OrElse ext = "wmv" Then
-                mnWVideo_Click(New Object, New System.EventArgs)
+                ' mnWVideo_Click toggles the window, so it is only called when the window is
+                ' not open yet.
+                If Not mnWVideo.Checked Then mnWVideo_Click(New Object, New System.EventArgs)
                 wmp.Visible = True
             End If
         End If
@@ -517,7 +522,8 @@ Partial Public Class FrmPLayer
     End Sub
 
     Private Sub mnHHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnHHelp.Click
-        Help.ShowHelp(Me, IO.Path.Combine(Application.StartupPath, "PlayerRENVOBEX.chm"))
+        ' F1 reaches this item also when MnHelp_Popup never ran, so the help file is looked for here too.
+        If File.Exists(IO.Path.Combine(Application.StartupPath, "PlayerRENVOBEX.chm")) Then Help.ShowHelp(Me, IO.Path.Combine(Application.StartupPath, "PlayerRENVOBEX.chm"))
     End Sub
 
     Private Sub MnHelp_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnHelp.Popup

@@ -79,11 +79,11 @@ Module Systeem
                         reg.WisInstelling(mserl, "", "PlayerRENVOBEX", False)
                         reg.WisInstelling(msepl, "", "", False)
                         reg.wisbestand(".MSEPL", "BeldeRex.Playlist")
-                        ' Put back the AudioCD play command saved under renvobex_back, then remove
-                        ' that backup. The read must come before the delete.
+                        ' Put back the AudioCD play command saved under renvobex_back, an empty one
+                        ' too, then remove that backup. The read must come before the delete.
                         reg.type = regtypes.HklmClasses
-                        Dim InName As String = reg.InstellingOpenen(InstelPad, "renvobex_back", "")
-                        If InName <> "" Then reg.InstellingOpslaan(InstelPad, "", InName)
+                        Dim InName As String = reg.InstellingOpenen(InstelPad, "renvobex_back", Nothing)
+                        If InName IsNot Nothing Then reg.InstellingOpslaan(InstelPad, "", InName)
                         reg.WisInstelling(InstelPad, "", "renvobex_back", False)
                     Finally
                         End

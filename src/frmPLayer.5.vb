@@ -179,7 +179,6 @@ Partial Public Class FrmPLayer
                 Loop Until Wi <> SinPL Or LBP.Items.Count = 1
                 LBP.SelectedIndex = Wi
             End If
-            SinPL = LBP.SelectedIndex
             OpenPLBestand()
         End If
     End Sub
@@ -202,7 +201,6 @@ Partial Public Class FrmPLayer
             wmp.Ctlcontrols.previous()
         ElseIf Playlist = True Then
             LBP.SelectedIndex = SinPL - 1
-            SinPL = LBP.SelectedIndex
             OpenPLBestand()
         End If
     End Sub
@@ -248,14 +246,14 @@ Partial Public Class FrmPLayer
         Dim E As String, arg() As String = System.Environment.GetCommandLineArgs, plst As String
         Select Case arg.Length - 1
             Case 1
-                ' A single argument ending in "msepl" opens as a playlist. Otherwise only mp3, mid
-                ' and wma are added; wav and video files are left out.
+                ' A single argument ending in "msepl" opens as a playlist. Otherwise only mp3, mid,
+                ' wma and wav are added; video files are left out.
                 E = LCase(Microsoft.VisualBasic.Right(arg(1), 5))
                 If E = "msepl" Then
                     openplaylist(arg(1))
                 Else
                     plst = LCase(Microsoft.VisualBasic.Right(arg(arg.Length - 1), 3))
-                    If plst = "mp3" Or plst = "mid" Or plst = "wma" Then
+                    If plst = "mp3" Or plst = "mid" Or plst = "wma" Or plst = "wav" Then
                         LBP.Items.Add(arg(1))
                     End If
                 End If
@@ -264,7 +262,7 @@ Partial Public Class FrmPLayer
             Case Else
                 For q As Integer = 0 To arg.Length - 1
                     plst = LCase(Microsoft.VisualBasic.Right(arg(q), 3))
-                    If plst = "mp3" Or plst = "mid" Or plst = "wma" Then
+                    If plst = "mp3" Or plst = "mid" Or plst = "wma" Or plst = "wav" Then
                         LBP.Items.Add(arg(q))
                     End If
                 Next
@@ -371,6 +369,7 @@ Partial Public Class FrmPLayer
         mnMicroSE.Checked = True
         F.tl = tl
         F.ShowDialog()
+        F.Dispose()
         subvenster = False
     End Sub
 

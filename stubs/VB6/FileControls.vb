@@ -76,10 +76,13 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
                 Next
             Next
             namen.Sort(StringComparer.OrdinalIgnoreCase)
+            Dim gekozen As Boolean = SelectedIndex >= 0
             BeginUpdate()
             Items.Clear()
             Items.AddRange(namen.ToArray())
             EndUpdate()
+            ' A refill drops the selection; the form is told, as a ListBox tells it of a new selection.
+            If gekozen Then OnSelectedIndexChanged(EventArgs.Empty)
         End Sub
     End Class
 

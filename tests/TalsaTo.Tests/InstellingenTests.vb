@@ -251,6 +251,23 @@ Public Class InstellingenTests
         Finally
             File.Delete(chm)
         End Try
+
+        ' F1 in a new window, whose Help menu was never opened: nothing without the help file,
+        ' the help (here Mono's message that it has no viewer) with it.
+        Opruimen()
+        speler = NieuweSpeler()
+        Dim F1 = Sub() OpUI(Sub() Roep(speler, "ProcessCmdKey", New Message(), Keys.F1))
+        tekst(0) = Nothing
+        Bericht(DialogResult.OK, tekst)
+        F1()
+        Assert.Null(tekst(0))
+        File.WriteAllText(chm, "")
+        Try
+            F1()
+            Assert.NotNull(tekst(0))
+        Finally
+            File.Delete(chm)
+        End Try
     End Sub
 
     <Fact>
@@ -379,6 +396,25 @@ Public Class InstellingenTests
             Assert.Null(Lees(regtypes.HklmClasses, cd, "renvobex_back"))
             Assert.Equal("&Bestand", OpUI(Function() speler.mnBestand.Text))
             Assert.Equal(ned, Lees(regtypes.LocalMachine, Systeem.msepl, "tl"))
+
+            ' Linked where there was no AudioCD command: the empty command is kept, and the box shows it.
+            OpUI(Sub()
+                     Systeem.reg.type = regtypes.HklmClasses
+                     Systeem.reg.WisInstelling(cd, "", "", False)
+                 End Sub)
+            inst = Open(Of FrmInstel)(speler, speler.MnBInstel)
+            OpUI(Sub()
+                     inst.chkKCD.Checked = True
+                     inst.knpOK.PerformClick()
+                 End Sub)
+            Assert.True(Wacht(Function() Not inst.Visible))
+            OpUI(Sub() inst.Dispose())
+            Assert.Equal("", Lees(regtypes.HklmClasses, cd, "renvobex_back"))
+            inst = Open(Of FrmInstel)(speler, speler.MnBInstel)
+            Assert.True(OpUI(Function() inst.chkKCD.Checked))
+            OpUI(Sub() inst.knpAnnuleren.PerformClick())
+            Assert.True(Wacht(Function() Not inst.Visible))
+            OpUI(Sub() inst.Dispose())
         Finally
             File.Delete(proef)
             File.Delete(ges)

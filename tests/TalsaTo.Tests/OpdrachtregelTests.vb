@@ -53,6 +53,12 @@ Public Class OpdrachtregelTests
         Assert.NotEqual(voor, Waarden(r))
         Draai(r, "/delete")
         Assert.Equal(voor, Waarden(r))
+
+        ' Linked where there was no AudioCD command: the empty command saved is put back.
+        Sleutel(r, "reg/ClassesRoot/audiocd/shell/play/command", "", cmd & " /cd ""%1""", "renvobex_back", "")
+        Draai(r, "/delete")
+        Assert.Contains("reg/ClassesRoot/audiocd/shell/play/command|=", Waarden(r))
+        Assert.DoesNotContain(Waarden(r), Function(w) w.Contains("renvobex_back") OrElse w.Contains(Programma()))
     End Sub
 
     <Fact>
@@ -99,6 +105,22 @@ Public Class OpdrachtregelTests
         Try
             Assert.True(Wacht(Function() Regels(log).Contains(Muziek & "Artiest A\0Titel A\0\0\0"), 30))
             Assert.Equal(Muziek & "Artiest B\0Titel B\0\0\0", Regels(log)(0))
+        Finally
+            p.Kill()
+            p.WaitForExit()
+        End Try
+
+        ' A .wav alone (one second of silence, 8 kHz mono) plays the same way.
+        Dim wav As String = Path.Combine(map, "geluid.wav")
+        Using w As New BinaryWriter(File.Create(wav))
+            w.Write(Text.Encoding.ASCII.GetBytes("RIFF")) : w.Write(36 + 16000) : w.Write(Text.Encoding.ASCII.GetBytes("WAVEfmt ")) : w.Write(16)
+            w.Write(CShort(1)) : w.Write(CShort(1)) : w.Write(8000) : w.Write(16000) : w.Write(CShort(2)) : w.Write(CShort(16))
+            w.Write(Text.Encoding.ASCII.GetBytes("data")) : w.Write(16000) : w.Write(New Byte(15999) {})
+        End Using
+        p = StartProgramma("""" & wav & """", Eigen(NieuweMap()))
+        Try
+            Assert.True(Wacht(Function() Vensters().Contains("""geluid - " & Systeem.tl.Waarde("obkd") & " ("), 30))
+            Assert.Contains("""BeldeRex Player.RENVOBEX - Playlist""", Vensters())
         Finally
             p.Kill()
             p.WaitForExit()

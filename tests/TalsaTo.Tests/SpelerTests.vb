@@ -275,6 +275,8 @@ Public Class SpelerTests
             Return speler.FBestand.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()
         End Function)
         Assert.Equal(New String() {"a.mp3", "b.mp3", "c.mp3"}, lijst)
+        ' As at the start: the type filter came after the folder, so no file is selected or opened.
+        Assert.False(OpUI(Function() speler.FBestand.SelectedIndex <> -1 OrElse speler.KnpOpen2.Enabled OrElse speler.TxtOpen.Text.EndsWith(".mp3")))
 
         OpUI(Sub()
             speler.FBestand.SelectedIndex = 1
@@ -322,7 +324,8 @@ Public Class SpelerTests
         Knop(speler, speler.TBPLOmhoog, speler.TBPL)
         Assert.Equal(New String() {a, b}, Playlist(speler))
 
-        Dialoog("DialogForm", Sub(d) KiesBestand(d, lijst))
+        ' Typed without extension, it gets the one the Open dialog lists (names are case-sensitive here).
+        Dialoog("DialogForm", Sub(d) KiesBestand(d, Path.Combine(map, "lijst")))
         Knop(speler, speler.TBPLOpslaan, speler.TBPL)
         Assert.Equal(New String() {a, b}, File.ReadAllLines(lijst))
         Knop(speler, speler.TBPLNieuw, speler.TBPL)
@@ -371,6 +374,10 @@ Public Class SpelerTests
         End Sub)
         Assert.Equal(b, url())
         Assert.Equal("BeldeRex Player.RENVOBEX - " & Systeem.tl.Waarde("plst"), OpUI(Function() speler.Text))
+
+        ' Nieuw while it plays: previous and next go off.
+        Knop(speler, speler.TBPLNieuw, speler.TBPL)
+        Assert.True(Wacht(Function() Not speler.TBBVolgende.Enabled AndAlso Not speler.TBBVorig.Enabled))
     End Sub
 
     <Fact>
@@ -399,6 +406,20 @@ Public Class SpelerTests
         End Sub)
         Assert.Equal(New String() {a}, Playlist(speler))
         Assert.Equal(Gestopt, OpUI(Function() speler.wmp.playState))
+
+        ' In playlist mode the missing next entry at the end of a track: No plays the one before again.
+        Dim kort As String = MaakMp3(map, "kort.mp3", "Kort", "Zanger", 1)
+        OpUI(Sub()
+            speler.LBP.Items.Clear()
+            speler.LBP.Items.AddRange(New Object() {kort, weg1})
+            speler.LBP.SelectedIndex = 0
+            Roep(speler, "LBP_DoubleClick", speler.LBP, EventArgs.Empty)
+        End Sub)
+        vraag(0) = Nothing
+        Bericht(DialogResult.No, vraag)
+        Assert.True(Wacht(Function() speler.LBP.Items.Count = 1))
+        Assert.True(Wacht(Function() speler.wmp.URL = kort AndAlso speler.wmp.playState = Speelt AndAlso speler.LBP.SelectedIndex = 0))
+        Assert.Equal(Systeem.tl.Waarde("gbng", "%nl", vbCrLf), vraag(0))
     End Sub
 
     ' ---- job 12 ----

@@ -21,11 +21,14 @@ Public Class VensterTests
         MaakMp3(schijf, "01.mp3", "Een", "Band", 30)
         MaakMp3(schijf, "02.mp3", "Twee", "Band", 30)
         MaakMp3(schijf, "03.mp3", "Drie", "Band", 30)
-        Environment.SetEnvironmentVariable("TALSATO_CDROM", NieuweMap() & Path.PathSeparator & schijf)
+        Dim ander As String = NieuweMap()
+        MaakMp3(ander, "01.mp3", "Ander een", "Koor", 30)
+        MaakMp3(ander, "02.mp3", "Ander twee", "Koor", 30)
+        Environment.SetEnvironmentVariable("TALSATO_CDROM", NieuweMap() & Path.PathSeparator & schijf & Path.PathSeparator & ander)
         Dim s As FrmPLayer = NieuweSpeler()
         OpUI(Sub()
                  s.TCVerkenCD.SelectedIndex = 1
-                 Assert.Equal(2, s.CmBCD.Items.Count)
+                 Assert.Equal(3, s.CmBCD.Items.Count)
                  ' The first drive is empty.
                  Assert.Equal(Systeem.tl.Waarde("gcdg"), s.LstPL.Items(0))
                  Assert.False(s.ChkCDSpeler.Enabled)
@@ -53,6 +56,12 @@ Public Class VensterTests
                  s.LstPL.SelectedIndex = 2
                  Roep(s, "LstPL_DoubleClick", s.LstPL, EventArgs.Empty)
                  Assert.Equal("Drie", s.wmp.currentMedia.getItemInfo("title"))
+                 ' Another drive shown: its double-clicked track plays, not the playing drive's.
+                 s.CmBCD.SelectedIndex = 2
+                 s.LstPL.SelectedIndex = 1
+                 Roep(s, "LstPL_DoubleClick", s.LstPL, EventArgs.Empty)
+                 Assert.Equal("Ander twee", s.wmp.currentMedia.getItemInfo("title"))
+                 s.CmBCD.SelectedIndex = 1
                  ' Eject: no disc, the CD player goes off.
                  s.knpUitwerpen.PerformClick()
                  Assert.Equal(New Object() {Systeem.tl.Waarde("gcdg")}, s.LstPL.Items.Cast(Of Object)().ToArray())
@@ -203,6 +212,12 @@ Public Class VensterTests
                  Assert.True(s.mnWVideo.Checked)
                  video = CType(Veld(s, "_FrmVideo"), Form)
                  Assert.Same(video, s.wmp.Parent)
+                 ' A second video plays in the open window.
+                 s.TxtOpen.Text = Path.ChangeExtension(avi, "wmv")
+                 File.Copy(avi, s.TxtOpen.Text)
+                 s.knpOpen.PerformClick()
+                 Assert.True(s.mnWVideo.Checked AndAlso video.Visible)
+                 Assert.Same(video, s.wmp.Parent)
                  ' Closing the window itself gives the player back too.
                  video.Close()
                  Assert.Same(s, s.wmp.Parent)
@@ -219,9 +234,10 @@ Public Class VensterTests
                  Systeem.reg.InstellingOpslaan(Systeem.msepl, "bw", "True")
              End Sub)
         Dim s As FrmPLayer = NieuweSpeler()
+        Dim hoog As Integer, plek As Drawing.Point
         OpUI(Sub()
-                 Dim hoog As Integer = s.Height
-                 Dim plek As Drawing.Point = s.TCVerkenCD.Location
+                 hoog = s.Height
+                 plek = s.TCVerkenCD.Location
                  Assert.True(s.TCVerkenCD.Visible)
                  s.mnVerken.PerformClick()
                  Assert.False(s.TCVerkenCD.Visible)
@@ -247,10 +263,17 @@ Public Class VensterTests
                  Assert.Equal(hoog, s.Height)
                  Assert.True(s.mnVerken.Enabled)
                  Assert.False(s.mnEVerken.Checked)
-                 ' With the tabs hidden, Extern shows them in their window and back hides them.
+                 ' With the tabs hidden, Extern shows them, whole, in their window and back hides them.
                  s.mnVerken.PerformClick()
                  s.mnEVerken.PerformClick()
                  Assert.True(s.TCVerkenCD.Visible)
+                 ev = CType(Veld(s, "_frEV"), Form)
+                 Assert.True(ev.ClientSize.Width >= s.TCVerkenCD.Right + 5 AndAlso ev.ClientSize.Height >= s.TCVerkenCD.Bottom + 5)
+             End Sub)
+        ' On the screen too: X has the tab control's window mapped.
+        Dim tabs As IntPtr = OpUI(Function() s.TCVerkenCD.Handle)
+        Assert.True(Wacht(Function() Getoond(tabs)))
+        OpUI(Sub()
                  CType(Veld(s, "_frEV"), Form).Close()
                  Assert.False(s.TCVerkenCD.Visible)
                  Assert.Equal(hoog - s.TCVerkenCD.Height, s.Height)
@@ -263,6 +286,14 @@ Public Class VensterTests
                  Assert.Equal(New Drawing.Point(plek.X - 25, plek.Y), s.TCVerkenCD.Location)
              End Sub)
     End Sub
+
+    ''' <summary>Whether X shows the window venster (xwininfo's map state).</summary>
+    Private Shared Function Getoond(ByVal venster As IntPtr) As Boolean
+        Dim info As New ProcessStartInfo("xwininfo", "-id " & venster.ToInt64()) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p As Process = Process.Start(info)
+            Return p.StandardOutput.ReadToEnd().Contains("Map State: IsViewable")
+        End Using
+    End Function
 
     <Fact>
     Public Sub Klein_venster_bedient_de_speler_en_gaat_terug()
