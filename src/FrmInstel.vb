@@ -128,7 +128,8 @@ Public Class FrmInstel
     ''' <summary>
     ''' The Finally block makes the restart happen even if closing frewb throws. A failure to delete
     ''' the "\Klein" settings is ignored. A new process is started before this one ends with End
-    ''' (Mono's Application.ExitThread would only end the dialog's message loop).
+    ''' (Mono's Application.ExitThread would only end the dialog's message loop); the tray icon and
+    ''' this dialog go first, so that no finalizer meets them at the exit.
     ''' </summary>
     Private Sub knpRWB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpRWB.Click
         If MessageBox.Show(tl.Waarde("herswb"), "BeldeRex Player.RENVOBEX", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -143,7 +144,9 @@ Public Class FrmInstel
                 Catch
                 End Try
                 frepl.Hide()
+                frepl.SluitNicon()
                 Process.Start(Application.ExecutablePath)
+                Me.Dispose()
                 End
             End Try
         End If
