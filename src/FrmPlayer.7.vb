@@ -522,8 +522,9 @@ Partial Public Class FrmPLayer
     End Sub
 
     Private Sub mnHHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnHHelp.Click
+        Dim chm As String = IO.Path.Combine(Application.StartupPath, "PlayerRENVOBEX.chm")
         ' F1 reaches this item also when MnHelp_Popup never ran, so the help file is looked for here too.
-        If File.Exists(IO.Path.Combine(Application.StartupPath, "PlayerRENVOBEX.chm")) Then Help.ShowHelp(Me, IO.Path.Combine(Application.StartupPath, "PlayerRENVOBEX.chm"))
+        If File.Exists(chm) Then Help.ShowHelp(Me, chm)
     End Sub
 
     Private Sub MnHelp_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnHelp.Popup
