@@ -8,6 +8,8 @@ Partial Class FrmBlader
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
+        ' The shared language object lets go of this form.
+        tl = Nothing
         MyBase.Dispose(disposing)
     End Sub
 

@@ -13,6 +13,8 @@ Partial Class FrmEQ
                 components.Dispose()
             End If
         End If
+        ' The shared language object lets go of this form.
+        tl = Nothing
         MyBase.Dispose(disposing)
     End Sub
     Friend WithEvents hsbZoeken As System.Windows.Forms.HScrollBar

@@ -14,11 +14,14 @@ Public Class FrmEQ
     End Property
 
     Private Sub TmWmp_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TmWmp.Tick
-        ' Any failure, such as having no media loaded, silently ends this tick and skips the steps
-        ' after it.
+        ' Any failure silently ends this tick and skips the steps after it. Having no media loaded
+        ' only skips the time text, so balance and volume still follow the player.
         Try
-            LblTijden.Text = "(" & Systeem.TijdOver(wmp) & "/" & wmp.currentMedia.durationString & ") " & _
-            tl.Waarde("volu") & ": " & CStr(hsbVol.Value) & " " & tl.Waarde("blns") & ": " & Balans()
+            Try
+                LblTijden.Text = "(" & Systeem.TijdOver(wmp) & "/" & wmp.currentMedia.durationString & ") " & _
+                tl.Waarde("volu") & ": " & CStr(hsbVol.Value) & " " & tl.Waarde("blns") & ": " & Balans()
+            Catch
+            End Try
             ' Setting Value from code raises no Scroll event, so this never writes back to the
             ' player.
             tbBalans.Value = wmp.settings.balance

@@ -6,6 +6,8 @@ Partial Class FrmInstel
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
+        ' The shared language object lets go of this form.
+        tl = Nothing
         MyBase.Dispose(disposing)
     End Sub
     Friend WithEvents knpwURL As System.Windows.Forms.Button

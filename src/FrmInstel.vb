@@ -19,14 +19,17 @@ Public Class FrmInstel
         If Not balkje Then Exit Sub
         Dim GBrush As New LinearGradientBrush(Me.ClientRectangle, Color.Gold, Color.Black, LinearGradientMode.Vertical)
         Dim rec As New Rectangle
+        Dim lettertype As New Font("Verdana", 10, FontStyle.Bold)
         With e.Graphics
             .FillRectangle(GBrush, New Rectangle(0, 0, 25, Me.ClientSize.Height))
             ' Moving the origin to the bottom left and rotating 270 degrees makes the title run
             ' upward along the strip.
             .TranslateTransform(2, Me.ClientSize.Height - 10)
             .RotateTransform(270)
-            .DrawString(tl.Waarde("inst"), New Font("Verdana", 10, FontStyle.Bold), Brushes.White, 0, 0)
+            .DrawString(tl.Waarde("inst"), lettertype, Brushes.White, 0, 0)
         End With
+        lettertype.Dispose()
+        GBrush.Dispose()
     End Sub
 
     Private Sub LnlBeldeRex_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LnlBeldeRex.LinkClicked
@@ -79,6 +82,9 @@ Public Class FrmInstel
         ' rewrites associations that differ from the loaded state.
         _incd = chkKCD.Checked
         _inpl = chkBKoppel.Checked
+        ' Setting the boxes above already ran their handlers against empty snapshots.
+        vcd = False
+        vpl = False
     End Sub
 
     Private Sub Chksi_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Chksi.CheckedChanged

@@ -9,6 +9,8 @@ Partial Class FrmKPlayer
                 components.Dispose()
             End If
         End If
+        ' The shared language object lets go of this form.
+        tl = Nothing
         MyBase.Dispose(disposing)
     End Sub
 

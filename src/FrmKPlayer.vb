@@ -129,7 +129,10 @@ Public Class FrmKPlayer
         Else
             Me.tbbVol.ImageIndex = 9
         End If
+        ' Each read of the image list makes a new bitmap, so the one shown before is let go.
+        Dim oud As Image = pcbVol.Image
         pcbVol.Image = ImLTB.Images(tbbVol.ImageIndex)
+        If oud IsNot Nothing Then oud.Dispose()
     End Sub
 
     Private Sub FrmKPlayer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

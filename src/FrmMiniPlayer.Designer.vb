@@ -8,6 +8,8 @@ Partial Public Class FrmMiniPlayer
                 components.Dispose()
             End If
         End If
+        ' The shared language object lets go of this form.
+        tl = Nothing
         MyBase.Dispose(disposing)
     End Sub
 

@@ -91,11 +91,14 @@ Partial Public Class FrmMiniPlayer
         Else
             TBBAB.ImageIndex = 7
         End If
+        ' Each read of the image list makes a new bitmap, so the one shown before is let go.
+        Dim oud As Image = pcbVol.Image
         If Systeem.frepl.wmp.settings.mute = True Then
             pcbVol.Image = imlTB.Images.Item(10)
         Else
             pcbVol.Image = imlTB.Images.Item(9)
         End If
+        If oud IsNot Nothing Then oud.Dispose()
     End Sub
 
     Private Sub lblTijd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTijd.Click

@@ -104,13 +104,14 @@ Partial Public Class FrmPLayer
         If Playlist Then
             EeN = True
             LN = True
-            ' SinPL is the index of the playlist entry last started by OpenPLBestand.
-            If SinPL <= 0 Then
+            ' SinPL is the index of the playlist entry last started by OpenPLBestand. Removing
+            ' entries or opening another list can leave it at or past the end of the list.
+            If SinPL <= 0 Or SinPL > LBP.Items.Count Then
                 TBBVorig.Enabled = False
             Else
                 TBBVorig.Enabled = True
             End If
-            If SinPL = LBP.Items.Count - 1 Then
+            If SinPL >= LBP.Items.Count - 1 Then
                 LN = True
                 TBBVolgende.Enabled = False
             Else
@@ -160,11 +161,14 @@ Partial Public Class FrmPLayer
         gr.TranslateTransform(2, ClientSize.Height - 10)
         gr.RotateTransform(270)
         ' The full name only fits at the Grootte1 height. Other heights get the shorter text.
+        Dim lettertype As New Font("Verdana", 10, FontStyle.Bold)
         If Me.Height = Grootte1 Then
-            gr.DrawString("BeldeRex Player.RENVOBEX", New Font("Verdana", 10, FontStyle.Bold), Brushes.White, 0, 0)
+            gr.DrawString("BeldeRex Player.RENVOBEX", lettertype, Brushes.White, 0, 0)
         Else
-            gr.DrawString("Player.RENVOBEX", New Font("Verdana", 10, FontStyle.Bold), Brushes.White, 0, 0)
+            gr.DrawString("Player.RENVOBEX", lettertype, Brushes.White, 0, 0)
         End If
+        lettertype.Dispose()
+        BrSprite.Dispose()
         gr = Nothing
     End Sub
 
@@ -281,8 +285,10 @@ Partial Public Class FrmPLayer
 
                         Case Windows.Forms.DialogResult.Abort
                             ' Abort stops the whole check. Entries after this one stay unchecked.
+                            item.Dispose()
                             Exit Sub
                     End Select
+                    item.Dispose()
                 End If
             Catch
 
@@ -321,6 +327,7 @@ Partial Public Class FrmPLayer
             Case Windows.Forms.DialogResult.Cancel
                 Me.LBP.Items.RemoveAt(SIn)
         End Select
+        item.Dispose()
 
     End Sub
 

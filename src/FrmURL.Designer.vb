@@ -10,6 +10,8 @@ Partial Class FrmURL
                 components.Dispose()
             End If
         End If
+        ' The shared language object lets go of this form.
+        tl = Nothing
         MyBase.Dispose(disposing)
     End Sub
     Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox

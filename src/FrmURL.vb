@@ -1,32 +1,35 @@
 Public Class FrmURL
     Public Shared Function OpenURL(ByVal hoofdform As IWin32Window) As String
         Try
-            Dim frURL As New FrmURL
-            Dim pad As String = IO.Path.Combine(Systeem.AppPad(), "ges.renvobex")
-            If IO.File.Exists(pad) Then
-                ' The history is read one line per entry, using file number 1.
-                FileOpen(1, pad, OpenMode.Input)
-                Do Until EOF(1)
-                    frURL.cmbURL.Items.Add(LineInput(1))
-                Loop
-                FileClose(1)
-            Else
-                ' A missing history file is created empty so the next open finds it.
-                FileOpen(1, pad, OpenMode.Output)
-                FileClose(1)
-            End If
-            If frURL.ShowDialog(hoofdform) = DialogResult.OK Then
-                ' The history file is rewritten only after OK, one entry per line, in list order.
-                FileOpen(1, pad, OpenMode.Output)
-                For i As Integer = 0 To frURL.cmbURL.Items.Count - 1
-                    PrintLine(1, frURL.cmbURL.Items(i))
-                Next
-                FileClose(1)
-                Return frURL.cmbURL.Text
-            Else
-                Return ""
-            End If
+            Using frURL As New FrmURL
+                Dim pad As String = IO.Path.Combine(Systeem.AppPad(), "ges.renvobex")
+                If IO.File.Exists(pad) Then
+                    ' The history is read one line per entry, using file number 1.
+                    FileOpen(1, pad, OpenMode.Input)
+                    Do Until EOF(1)
+                        frURL.cmbURL.Items.Add(LineInput(1))
+                    Loop
+                    FileClose(1)
+                Else
+                    ' A missing history file is created empty so the next open finds it.
+                    FileOpen(1, pad, OpenMode.Output)
+                    FileClose(1)
+                End If
+                If frURL.ShowDialog(hoofdform) = DialogResult.OK Then
+                    ' The history file is rewritten only after OK, one entry per line, in list order.
+                    FileOpen(1, pad, OpenMode.Output)
+                    For i As Integer = 0 To frURL.cmbURL.Items.Count - 1
+                        PrintLine(1, frURL.cmbURL.Items(i))
+                    Next
+                    FileClose(1)
+                    Return frURL.cmbURL.Text
+                Else
+                    Return ""
+                End If
+            End Using
         Catch ex As Exception
+            ' File number 1 is closed again, so that the next call can open the history.
+            FileClose(1)
         End Try
         ' An exception from any step ends here, so callers get Nothing on failure and "" on
         ' cancel.
@@ -84,8 +87,8 @@ Public Class FrmURL
 
     Private Sub mnWGeheugen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnWGeheugen.Click
         If MessageBox.Show(tl.Waarde("wisurlg"), "MicroSE Player.RENVOBEX", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-            Dim pad As String = IO.Path.Combine(Application.StartupPath, "ges.renvobex")
-            Kill(pad)
+            Dim pad As String = IO.Path.Combine(AppPad(), "ges.renvobex")
+            If IO.File.Exists(pad) Then Kill(pad)
             cmbURL.Items.Clear()
         End If
     End Sub

@@ -8,10 +8,12 @@ Public Class MSNMuziekInfo
     Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal Hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
     Private Declare Function FindWindow Lib "user32" Alias "FindWindowA" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpClassName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpWindowName As String) As IntPtr
     Private Declare Function FindWindowEx Lib "user32" Alias "FindWindowExA" (ByVal hWnd1 As IntPtr, ByVal hWnd2 As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal lpsz1 As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpsz2 As String) As IntPtr
-    Public Function VarPtr(ByVal o As Object) As IntPtr
-        Dim h As System.Runtime.InteropServices.GCHandle = System.Runtime.InteropServices.GCHandle.Alloc(o, Runtime.InteropServices.GCHandleType.Pinned)
+    ''' <summary>
+    ''' o stays pinned, and so at this address, until the caller frees h.
+    ''' </summary>
+    Public Function VarPtr(ByVal o As Object, ByRef h As System.Runtime.InteropServices.GCHandle) As IntPtr
+        h = System.Runtime.InteropServices.GCHandle.Alloc(o, Runtime.InteropServices.GCHandleType.Pinned)
         Dim rv As IntPtr = h.AddrOfPinnedObject
-        h.Free()
         Return rv
     End Function
     Public Sub wisMuziekInfo()
@@ -26,6 +28,7 @@ Public Class MSNMuziekInfo
         Dim hwndWMP As IntPtr
         Dim cds As COPYDATASTRUCT
         Dim str As String
+        Dim hStr, hCds As System.Runtime.InteropServices.GCHandle
 
 
         ' VB has no escape sequences, so each "\0" is a literal backslash-zero separator, and only
@@ -34,7 +37,7 @@ Public Class MSNMuziekInfo
         str = "\0Music\0" & Math.Abs(CInt(r_bShow)) & "\0" & r_sFormat & "\0" & r_sArtiest & "\0" & r_sTitel & "\0\0" & r_sWMContentID & "\0" & vbNullChar
 
         cds.dwData = New IntPtr(&H547)
-        cds.lpData = VarPtr(str)
+        cds.lpData = VarPtr(str, hStr)
         ' NumChars * 2 
         cds.cbData = Len(str) * 2
 
@@ -44,9 +47,12 @@ Public Class MSNMuziekInfo
             hwndMsgrUIManager = FindWindowEx(IntPtr.Zero, hwndMsgrUIManager, "MsnMsgrUIManager", vbNullString)
 
             If hwndMsgrUIManager <> IntPtr.Zero Then
-                SendMessage(hwndMsgrUIManager, WM_COPYDATA, IntPtr.Zero, VarPtr(cds))
-                Return
+                SendMessage(hwndMsgrUIManager, WM_COPYDATA, IntPtr.Zero, VarPtr(cds, hCds))
+                hCds.Free()
+                Exit Do
             End If
         Loop While hwndMsgrUIManager <> IntPtr.Zero
+        ' The text is let go only now, after Messenger has read it.
+        hStr.Free()
     End Sub
 End Class

@@ -10,6 +10,8 @@ Partial Class FrmInfo
                     components.Dispose()
                 End If
             End If
+            ' The shared language object lets go of this form.
+            tl = Nothing
             MyBase.Dispose(disposing)
         Else
             RaiseEvent verberg(New Object, New System.ComponentModel.CancelEventArgs)

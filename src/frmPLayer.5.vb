@@ -70,9 +70,11 @@ Partial Public Class FrmPLayer
         frBlader.map = bboxpd
         If frBlader.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             TxtOpen.Text = frBlader.bestand
+            frBlader.Dispose()
             subvenster = False
             Return "Ok"
         Else
+            frBlader.Dispose()
             subvenster = False
             Return Nothing
         End If
@@ -326,6 +328,7 @@ Partial Public Class FrmPLayer
             nicon.Visible = si
             ZetTaal()
         End If
+        nw.Dispose()
         subvenster = False
     End Sub
 

@@ -378,6 +378,12 @@ Public Class InstellingenTests
             Assert.Equal("""" & Application.ExecutablePath & """ /cd ""%1""", Lees(regtypes.HklmClasses, cd, ""))
             Assert.Equal("oudespeler %1", Lees(regtypes.HklmClasses, cd, "renvobex_back"))
 
+            ' OK without a change leaves the saved AudioCD command alone.
+            inst = Open(Of FrmInstel)(speler, speler.MnBInstel)
+            OpUI(Sub() inst.knpOK.PerformClick())
+            Assert.True(Wacht(Function() Not inst.Visible))
+            Assert.Equal("oudespeler %1", Lees(regtypes.HklmClasses, cd, "renvobex_back"))
+
             ' Opened again it shows what was stored; undoing both associations puts things back.
             inst = Open(Of FrmInstel)(speler, speler.MnBInstel)
             OpUI(Sub()

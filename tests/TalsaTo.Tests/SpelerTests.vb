@@ -378,6 +378,21 @@ Public Class SpelerTests
         ' Nieuw while it plays: previous and next go off.
         Knop(speler, speler.TBPLNieuw, speler.TBPL)
         Assert.True(Wacht(Function() Not speler.TBBVolgende.Enabled AndAlso Not speler.TBBVorig.Enabled))
+
+        ' The last entry plays and the entries are removed from the top: next stays off, and
+        ' previous too once the list is empty.
+        OpUI(Sub()
+            speler.LBP.Items.AddRange(New Object() {a, b})
+            speler.LBP.SelectedIndex = 1
+            Roep(speler, "LBP_DoubleClick", speler.LBP, EventArgs.Empty)
+            For Each aan As Boolean In New Boolean() {True, False}
+                speler.LBP.SelectedIndex = 0
+                Roep(speler, "TBPL_ButtonClick", speler.TBPL, New ToolBarButtonClickEventArgs(speler.TBPLV))
+                Roep(speler, "Timer3_Tick", speler.Timer3, EventArgs.Empty)
+                Assert.False(speler.TBBVolgende.Enabled)
+                Assert.Equal(aan, speler.TBBVorig.Enabled)
+            Next
+        End Sub)
     End Sub
 
     <Fact>
