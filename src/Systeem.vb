@@ -30,11 +30,11 @@ Module Systeem
     Public bboxwt As Integer
     Public bboxpd As String
     ''' <summary>
-    ''' File shared by every copy (a named mutex is local to one process under Mono). Main locks it
-    ''' with EersteKopie, and this module field keeps it for the life of the process, so a second
-    ''' copy finds it already locked.
+    ''' File shared by every copy of one user (a named mutex is local to one process under Mono).
+    ''' Main locks it with EersteKopie, and this module field keeps it for the life of the process, so
+    ''' a second copy finds it already locked. Another user's file can't be opened, so each user has one.
     ''' </summary>
-    Private mtx As New IO.FileStream(IO.Path.Combine(IO.Path.GetTempPath(), "TalsaTo"), IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite)
+    Private mtx As New IO.FileStream(IO.Path.Combine(IO.Path.GetTempPath(), "TalsaTo-" & Environment.UserName), IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite)
     Private Function EersteKopie() As Boolean
         Try
             mtx.Lock(0, 1)
@@ -173,10 +173,12 @@ Module Systeem
     End Sub
     Sub Main()
         ' The stored language, or Nederlands.csv, is loaded only when LC has not already loaded
-        ' one.
-        If Not (LC()) Then tl = New BeldeRex.Taal.CLSTaal( _
-                            reg.InstellingOpenen(regtypes.LocalMachine, msepl, "tl", IO.Path.Combine(AppPad(), "Talen", "Nederlands.csv")), _
-                            AppPad())
+        ' one. A stored language file that is gone, say after the program moved, counts as none.
+        If Not (LC()) Then
+            Dim taal As String = reg.InstellingOpenen(regtypes.LocalMachine, msepl, "tl", Nothing)
+            If Not IO.File.Exists(taal) Then taal = IO.Path.Combine(AppPad(), "Talen", "Nederlands.csv")
+            tl = New BeldeRex.Taal.CLSTaal(taal, AppPad())
+        End If
         ' Under a debugger the single-copy check is skipped.
         If Not System.Diagnostics.Debugger.IsAttached Then
             If Not EersteKopie() Then

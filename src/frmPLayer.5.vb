@@ -151,8 +151,9 @@ Partial Public Class FrmPLayer
     Private Sub VolgendNummer()
         If disc = False And Playlist = False Then
             Try
-                ' At the last item SIn becomes Count, so the selection below goes past the end.
-                ' The Finally still clears volgende.
+                ' At the last item SIn becomes Count, so the selection below goes past the end, as
+                ' it does when a type filter left fewer files. The Catch ignores the resulting
+                ' error, and the Finally still clears volgende.
                 If SIn + 1 = FBestand.Items.Count Then SIn = FBestand.Items.Count
                 ' Every item is deselected first, so SelectedIndex reads back only the new item.
                 For n As Integer = 0 To FBestand.Items.Count - 1
@@ -161,6 +162,7 @@ Partial Public Class FrmPLayer
                 FBestand.SetSelected(SIn + 1, True)
                 SIn = FBestand.SelectedIndex
                 OpenBestand()
+            Catch
             Finally
                 volgende = False
             End Try

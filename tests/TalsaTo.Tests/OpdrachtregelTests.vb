@@ -77,6 +77,14 @@ Public Class OpdrachtregelTests
             p.WaitForExit()
             File.Delete(taal)
         End Try
+        ' With the stored language file gone, the next start loads Nederlands.csv.
+        p = StartProgramma("", Eigen(r))
+        Try
+            Assert.True(Wacht(Function() Vensters().Contains("""&Besturing"""), 30))
+        Finally
+            p.Kill()
+            p.WaitForExit()
+        End Try
     End Sub
 
     <Fact>

@@ -302,6 +302,10 @@ Public Class SpelerTests
             speler.knpToevoegen.PerformClick()
         End Sub)
         Assert.Equal(New String() {a, c}, Playlist(speler))
+        ' Next after the video filter left no file: nothing happens.
+        OpUI(Sub() speler.cmbMedia.SelectedIndex = 2)
+        Knop(speler, speler.TBBVolgende)
+        Assert.Equal(a, url())
     End Sub
 
     ' ---- job 11 ----
