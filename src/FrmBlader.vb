@@ -118,15 +118,15 @@ Partial Public Class FrmBlader
     End Sub
 
     Private Sub cmbType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbType.SelectedIndexChanged
-        Dim alle() As String = {"*.mpg", "*.avi", "*.wmv"}
+        Dim vid() As String = {"*.mpg", "*.avi", "*.wmv"}
         Dim aud() As String = {"*.mp3", "*.wma", "*.wav", "*.mid"}
-        Dim vid() As String = {"*.mp3", "*.wma", "*.wav", "*.mid", "*.mpg", "*.avi", "*.wmv"}
+        Dim alle() As String = {"*.mp3", "*.wma", "*.wav", "*.mid", "*.mpg", "*.avi", "*.wmv"}
         ' Index 0 gets all seven patterns, index 1 the four audio ones, index 2 the three video
         ' ones.
         Select Case cmbType.SelectedIndex
-            Case 0 : bb.Filter = vid
+            Case 0 : bb.Filter = alle
             Case 1 : bb.Filter = aud
-            Case 2 : bb.Filter = alle
+            Case 2 : bb.Filter = vid
         End Select
     End Sub
 

@@ -28,7 +28,7 @@ Public Class FrmInfo
         End With
     End Sub
 
-    Private Sub knpSlult_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpSluit.Click
+    Private Sub knpSluit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpSluit.Click
         sluiten = True
         Close()
     End Sub

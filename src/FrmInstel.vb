@@ -15,7 +15,7 @@ Public Class FrmInstel
         InitializeComponent()
     End Sub
 
-    Private Sub FrmPLayer_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub FrmInstel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         If Not balkje Then Exit Sub
         Dim GBrush As New LinearGradientBrush(Me.ClientRectangle, Color.Gold, Color.Black, LinearGradientMode.Vertical)
         Dim rec As New Rectangle

@@ -19,7 +19,7 @@ Public Class FrmKPlayer
 
     End Sub
 
-    Private Sub insops()
+    Private Sub InstellingenOpslaan()
         Dim r As New BeldeRex.Register.klsSReg()
         r.type = BeldeRex.Register.regtypes.LocalMachine
 
@@ -40,7 +40,7 @@ Public Class FrmKPlayer
     ''' A missing value falls back to the current position, elapsed time, info shown and slider
     ''' hidden.
     ''' </summary>
-    Private Sub insopen()
+    Private Sub InstellingenOpenen()
         Dim r As New BeldeRex.Register.klsSReg()
         r.type = BeldeRex.Register.regtypes.LocalMachine
 
@@ -117,8 +117,8 @@ Public Class FrmKPlayer
         'OVERIGE KNOPPEN
         Me.TBBVorige.Enabled = frepl.TBBVorig.Enabled
         Me.TBBVolgende.Enabled = frepl.TBBVolgende.Enabled
-        Me.TBBAfspelen.Enabled = frepl.TBB2.Enabled
-        Me.TBBStop.Enabled = frepl.TBB4.Enabled
+        Me.TBBAfspelen.Enabled = frepl.TBBAfspelen.Enabled
+        Me.TBBStop.Enabled = frepl.TBBStop.Enabled
 
         'WEERGAVE VOLUMEREGELAAR
         Me.tcbVol.Value = frepl.wmp.settings.volume
@@ -136,7 +136,7 @@ Public Class FrmKPlayer
     End Sub
 
     Private Sub FrmKPlayer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        insopen()
+        InstellingenOpenen()
         ' Checked is set first because mnIWV_Click toggles. Calling it then hides the label and
         ' shrinks the form by the label's height.
         If Not Me.info Then
@@ -178,7 +178,7 @@ Public Class FrmKPlayer
     ''' Settings are saved on every close, including when the main form closes this window.
     ''' </summary>
     Private Sub FrmKPlayer_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        insops()
+        InstellingenOpslaan()
         Systeem.ewb = False
     End Sub
 

@@ -84,8 +84,8 @@ Partial Public Class FrmMiniPlayer
         TBBVerken.Pushed = Systeem.frepl.mnEVerken.Checked
         TBBVorige.Enabled = Systeem.frepl.TBBVorig.Enabled
         TBBVolgende.Enabled = Systeem.frepl.TBBVolgende.Enabled
-        TBBAfspelen.Enabled = Systeem.frepl.TBB2.Enabled
-        TBBStop.Enabled = Systeem.frepl.TBB4.Enabled
+        TBBAfspelen.Enabled = Systeem.frepl.TBBAfspelen.Enabled
+        TBBStop.Enabled = Systeem.frepl.TBBStop.Enabled
         If Me.TopMost = True Then
             TBBAB.ImageIndex = 8
         Else

@@ -273,7 +273,7 @@ Partial Public Class FrmPLayer
         End Select
     End Sub
 
-    Private Sub Openen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpOpen.Click
+    Private Sub knpOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles knpOpen.Click
         ' If the text still names the selected list file, SIn follows the list. Otherwise
         ' VeranderMap marks that a path from outside the list is being opened.
         If TxtOpen.Text = FBestand.Path & IO.Path.DirectorySeparatorChar & FBestand.FileName Then
@@ -322,7 +322,7 @@ Partial Public Class FrmPLayer
         End If
     End Sub
 
-    Private Sub MnInstel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnBInstel.Click
+    Private Sub MnBInstel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnBInstel.Click
         subvenster = True
         Dim nw As New FrmInstel
         nw.tl = tl
@@ -358,7 +358,7 @@ Partial Public Class FrmPLayer
             Me.mnWEWB.Enabled = True
             Me.mnWerkbalk.Enabled = True
         End If
-        If winver.g(False, True) < "5.0" And Environment.OSVersion.Platform = PlatformID.Win32Windows Then
+        If winver.WindowsVersie(False, True) < "5.0" And Environment.OSVersion.Platform = PlatformID.Win32Windows Then
             mnBalkje.Visible = False
             mnWBar001.Visible = False
         End If
@@ -390,12 +390,12 @@ Partial Public Class FrmPLayer
                 wmp.Ctlcontrols.stop()
             Case "bovenaan"
                 ' Image 5 shows the pushed state and image 4 the released one. ba follows TopMost.
-                If TBB5.Pushed = True Then
-                    TBB5.ImageIndex = 5
+                If TBBBovenaan.Pushed = True Then
+                    TBBBovenaan.ImageIndex = 5
                     TopMost = True
                     ba = True
                 Else
-                    TBB5.ImageIndex = 4
+                    TBBBovenaan.ImageIndex = 4
                     TopMost = False
                     ba = False
                 End If
@@ -429,24 +429,24 @@ Partial Public Class FrmPLayer
         Try
             Select Case wmp.playState
                 Case WMPLib.WMPPlayState.wmppsPlaying
-                    TBB2.Visible = False
-                    TBB3.Visible = True
-                    TBB3.Enabled = True
-                    TBB4.Enabled = True
+                    TBBAfspelen.Visible = False
+                    TBBPauze.Visible = True
+                    TBBPauze.Enabled = True
+                    TBBStop.Enabled = True
                 Case WMPLib.WMPPlayState.wmppsStopped, WMPLib.WMPPlayState.wmppsReady
-                    TBB2.Visible = True
-                    TBB2.Enabled = True
-                    TBB3.Visible = False
-                    TBB4.Enabled = False
+                    TBBAfspelen.Visible = True
+                    TBBAfspelen.Enabled = True
+                    TBBPauze.Visible = False
+                    TBBStop.Enabled = False
                 Case WMPLib.WMPPlayState.wmppsPaused
-                    TBB2.Visible = True
-                    TBB2.Enabled = True
-                    TBB3.Visible = False
-                    TBB4.Enabled = True
+                    TBBAfspelen.Visible = True
+                    TBBAfspelen.Enabled = True
+                    TBBPauze.Visible = False
+                    TBBStop.Enabled = True
                 Case WMPLib.WMPPlayState.wmppsUndefined
-                    TBB2.Enabled = False
-                    TBB3.Visible = False
-                    TBB4.Enabled = False
+                    TBBAfspelen.Enabled = False
+                    TBBPauze.Visible = False
+                    TBBStop.Enabled = False
 
             End Select
             ' Previous and next are only enabled or disabled here in file and CD mode; in playlist

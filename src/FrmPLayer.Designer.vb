@@ -43,7 +43,7 @@ Partial Public Class FrmPLayer
         Me.HSBZoek = New System.Windows.Forms.HScrollBar
         Me.lblZoek = New System.Windows.Forms.Label
         Me.TB = New System.Windows.Forms.ToolBar
-        Me.TBB1 = New System.Windows.Forms.ToolBarButton
+        Me.TBBOpen = New System.Windows.Forms.ToolBarButton
         Me.CtmOpen = New System.Windows.Forms.ContextMenu
         Me.ctmBlader = New System.Windows.Forms.MenuItem
         Me.ctmURLOpenen = New System.Windows.Forms.MenuItem
@@ -51,17 +51,17 @@ Partial Public Class FrmPLayer
         Me.ctmOpenen = New System.Windows.Forms.MenuItem
         Me.TBBVerken = New System.Windows.Forms.ToolBarButton
         Me.TBSep1 = New System.Windows.Forms.ToolBarButton
-        Me.TBB2 = New System.Windows.Forms.ToolBarButton
-        Me.TBB3 = New System.Windows.Forms.ToolBarButton
-        Me.TBB4 = New System.Windows.Forms.ToolBarButton
+        Me.TBBAfspelen = New System.Windows.Forms.ToolBarButton
+        Me.TBBPauze = New System.Windows.Forms.ToolBarButton
+        Me.TBBStop = New System.Windows.Forms.ToolBarButton
         Me.TBSep2 = New System.Windows.Forms.ToolBarButton
         Me.TBBVorig = New System.Windows.Forms.ToolBarButton
         Me.TBBVolgende = New System.Windows.Forms.ToolBarButton
         Me.TBSep3 = New System.Windows.Forms.ToolBarButton
         Me.TbBVol = New System.Windows.Forms.ToolBarButton
         Me.TBSep4 = New System.Windows.Forms.ToolBarButton
-        Me.TBB5 = New System.Windows.Forms.ToolBarButton
-        Me.TBB6 = New System.Windows.Forms.ToolBarButton
+        Me.TBBBovenaan = New System.Windows.Forms.ToolBarButton
+        Me.TBBKleinVenster = New System.Windows.Forms.ToolBarButton
         Me.OFD = New System.Windows.Forms.OpenFileDialog
         Me.LblNummer = New System.Windows.Forms.Label
         Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
@@ -351,7 +351,7 @@ Partial Public Class FrmPLayer
         'TB
         '
         Me.TB.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
-        Me.TB.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.TBB1, Me.TBBVerken, Me.TBSep1, Me.TBB2, Me.TBB3, Me.TBB4, Me.TBSep2, Me.TBBVorig, Me.TBBVolgende, Me.TBSep3, Me.TbBVol, Me.TBSep4, Me.TBB5, Me.TBB6})
+        Me.TB.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.TBBOpen, Me.TBBVerken, Me.TBSep1, Me.TBBAfspelen, Me.TBBPauze, Me.TBBStop, Me.TBSep2, Me.TBBVorig, Me.TBBVolgende, Me.TBSep3, Me.TbBVol, Me.TBSep4, Me.TBBBovenaan, Me.TBBKleinVenster})
         Me.TB.Divider = False
         Me.TB.DropDownArrows = True
         Me.TB.ImageList = Me.ImLTB
@@ -362,13 +362,13 @@ Partial Public Class FrmPLayer
         Me.TB.TabIndex = 4
         Me.TB.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
         '
-        'TBB1
+        'TBBOpen
         '
-        Me.TBB1.DropDownMenu = Me.CtmOpen
-        Me.TBB1.ImageIndex = 6
-        Me.TBB1.Style = System.Windows.Forms.ToolBarButtonStyle.DropDownButton
-        Me.TBB1.Tag = "open"
-        Me.TBB1.ToolTipText = "Open een bestand..."
+        Me.TBBOpen.DropDownMenu = Me.CtmOpen
+        Me.TBBOpen.ImageIndex = 6
+        Me.TBBOpen.Style = System.Windows.Forms.ToolBarButtonStyle.DropDownButton
+        Me.TBBOpen.Tag = "open"
+        Me.TBBOpen.ToolTipText = "Open een bestand..."
         '
         'CtmOpen
         '
@@ -407,23 +407,23 @@ Partial Public Class FrmPLayer
         '
         Me.TBSep1.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
         '
-        'TBB2
+        'TBBAfspelen
         '
-        Me.TBB2.ImageIndex = 1
-        Me.TBB2.Tag = "afspelen"
-        Me.TBB2.ToolTipText = "Afspelen"
+        Me.TBBAfspelen.ImageIndex = 1
+        Me.TBBAfspelen.Tag = "afspelen"
+        Me.TBBAfspelen.ToolTipText = "Afspelen"
         '
-        'TBB3
+        'TBBPauze
         '
-        Me.TBB3.ImageIndex = 2
-        Me.TBB3.Tag = "pauze"
-        Me.TBB3.ToolTipText = "Pauze"
+        Me.TBBPauze.ImageIndex = 2
+        Me.TBBPauze.Tag = "pauze"
+        Me.TBBPauze.ToolTipText = "Pauze"
         '
-        'TBB4
+        'TBBStop
         '
-        Me.TBB4.ImageIndex = 3
-        Me.TBB4.Tag = "stop"
-        Me.TBB4.ToolTipText = "Stoppen"
+        Me.TBBStop.ImageIndex = 3
+        Me.TBBStop.Tag = "stop"
+        Me.TBBStop.ToolTipText = "Stoppen"
         '
         'TBSep2
         '
@@ -455,18 +455,18 @@ Partial Public Class FrmPLayer
         '
         Me.TBSep4.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
         '
-        'TBB5
+        'TBBBovenaan
         '
-        Me.TBB5.ImageIndex = 4
-        Me.TBB5.Style = System.Windows.Forms.ToolBarButtonStyle.ToggleButton
-        Me.TBB5.Tag = "bovenaan"
-        Me.TBB5.ToolTipText = "Het venster is altijd boven alle andere vensters"
+        Me.TBBBovenaan.ImageIndex = 4
+        Me.TBBBovenaan.Style = System.Windows.Forms.ToolBarButtonStyle.ToggleButton
+        Me.TBBBovenaan.Tag = "bovenaan"
+        Me.TBBBovenaan.ToolTipText = "Het venster is altijd boven alle andere vensters"
         '
-        'TBB6
+        'TBBKleinVenster
         '
-        Me.TBB6.ImageIndex = 10
-        Me.TBB6.Tag = "kv"
-        Me.TBB6.ToolTipText = "Klein venster"
+        Me.TBBKleinVenster.ImageIndex = 10
+        Me.TBBKleinVenster.Tag = "kv"
+        Me.TBBKleinVenster.ToolTipText = "Klein venster"
         '
         'OFD
         '

@@ -5,7 +5,7 @@ Partial Public Class FrmPLayer
 #Region " Windows Form Designer generated code "
     ' Declare variables
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmPLayer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Maak wgp aan
         MaakMPLay()
         'Stel variabelen in
@@ -59,10 +59,10 @@ Partial Public Class FrmPLayer
                 DMap.Path = System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyMusic)
             End Try
         End If
-        TBB5.Pushed = Systeem.ba  ' Zet het abba knopje goed
-        Select Case TBB5.Pushed
+        TBBBovenaan.Pushed = Systeem.ba  ' Zet het abba knopje goed
+        Select Case TBBBovenaan.Pushed
             Case True
-                TBB5.ImageIndex = 5
+                TBBBovenaan.ImageIndex = 5
         End Select
         Systeem.wg = True
         Try
@@ -83,7 +83,7 @@ Partial Public Class FrmPLayer
         LN = True
         Me.ResizeRedraw = True
         cmbMedia.SelectedIndex = 0
-        If winver.g(False, True) < "5.0" And System.Environment.OSVersion.Platform = PlatformID.Win32Windows Then
+        If winver.WindowsVersie(False, True) < "5.0" And System.Environment.OSVersion.Platform = PlatformID.Win32Windows Then
             Systeem._balkje = False
         End If
         If Systeem.si = False Then
@@ -130,19 +130,19 @@ Partial Public Class FrmPLayer
             mnHHelp.Text = con & .Waarde("hlp2") '"Help"
             mnHOver.Text = con & .Waarde("ovr") & pnt '"Over BeldeRex.RENVOBEX 2.0 prealfa..."
             GrpBesturing.Text = con & .Waarde("bes") '"Besturing"
-            TBB1.ToolTipText = .Waarde("oeb") '"Openen en beginnen met afspelen"
+            TBBOpen.ToolTipText = .Waarde("oeb") '"Openen en beginnen met afspelen"
             ctmBlader.Text = con & .Waarde("bldr") '"Bladeren"
             ctmURLOpenen.Text = con & .Waarde("uopen") & pnt '"URL openen..."
             ctmOpenen.Text = con & .Waarde("opn") '"Openen"
             TBBVerken.ToolTipText = .Waarde("odv") & " (ctrl+v)" ' "Openen en dan verkennen"
-            TBB2.ToolTipText = .Waarde("afsp") '"Afspelen"
-            TBB3.ToolTipText = .Waarde("pauze") '"Pauzeren"
-            TBB4.ToolTipText = .Waarde("stop") '"Stop"
+            TBBAfspelen.ToolTipText = .Waarde("afsp") '"Afspelen"
+            TBBPauze.ToolTipText = .Waarde("pauze") '"Pauzeren"
+            TBBStop.ToolTipText = .Waarde("stop") '"Stop"
             TBBVorig.ToolTipText = .Waarde("vgn") '"Vorig nummer"
             TBBVolgende.ToolTipText = .Waarde("vdn") '"Volgende nummer"
             TbBVol.ToolTipText = .Waarde("vol") '"Volume"
-            TBB5.ToolTipText = .Waarde("aba") '"Abba"
-            TBB6.ToolTipText = .Waarde("kv") & " " & .Waarde("ven") '"Voorbeeld - verklening globale vergroting werkbalkje"
+            TBBBovenaan.ToolTipText = .Waarde("aba") '"Abba"
+            TBBKleinVenster.ToolTipText = .Waarde("kv") & " " & .Waarde("ven") '"Voorbeeld - verklening globale vergroting werkbalkje"
             ''''''''''''''Tekst van knoppen en dergelijke waren
             knpOpen.Text = .Waarde("opn")
             KnpOpen2.Text = .Waarde("opn")
@@ -209,7 +209,7 @@ Partial Public Class FrmPLayer
             If Systeem.ewb = True Then
                 Systeem.frewb.Close()
             End If
-            ' The folder shown at exit is written where Laadregister reads it, and Form1_Load reopens it at the next
+            ' The folder shown at exit is written where Laadregister reads it, and FrmPLayer_Load reopens it at the next
             ' start.
             Systeem.hp = DMap.Path
             Systeem.reg.type = BeldeRex.Register.regtypes.LocalMachine
@@ -454,11 +454,11 @@ Partial Public Class FrmPLayer
         wmp.Ctlcontrols.pause()
     End Sub
     Private Sub ctmNicon_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctmNicon.Popup
-        ctmNAfspelen.Enabled = Me.TBB2.Enabled
-        ctmNAfspelen.Visible = Me.TBB2.Visible
-        ctmNPauze.Enabled = Me.TBB3.Enabled
-        ctmNPauze.Visible = Me.TBB3.Visible
-        ctmNstop.Enabled = Me.TBB4.Enabled
+        ctmNAfspelen.Enabled = Me.TBBAfspelen.Enabled
+        ctmNAfspelen.Visible = Me.TBBAfspelen.Visible
+        ctmNPauze.Enabled = Me.TBBPauze.Enabled
+        ctmNPauze.Visible = Me.TBBPauze.Visible
+        ctmNstop.Enabled = Me.TBBStop.Enabled
         ctmVorige.Enabled = Me.TBBVorig.Enabled
         ctmVolgende.Enabled = Me.TBBVolgende.Enabled
         If Systeem.wg = True Then

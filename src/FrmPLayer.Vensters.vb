@@ -262,25 +262,25 @@ Partial Public Class FrmPLayer
     End Sub
 
     Private Sub mnEControleer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnEControleer.Click
-        For [IN] As Integer = 0 To LBP.Items.Count - 1
+        For n As Integer = 0 To LBP.Items.Count - 1
             Try
-                best = LBP.GetItemText(LBP.Items([IN]))
+                best = LBP.GetItemText(LBP.Items(n))
 
                 If Not File.Exists(best) Then
                     Dim item As New FrmVeranderItem
                     item.txtBestand.Text = best
                     Select Case item.ShowDialog
                         Case Windows.Forms.DialogResult.OK
-                            LBP.Items.RemoveAt([IN])
+                            LBP.Items.RemoveAt(n)
                             ' The entry is replaced in place by the current value of best, keeping
                             ' its position.
-                            LBP.Items.Insert([IN], best)
+                            LBP.Items.Insert(n, best)
                         Case Windows.Forms.DialogResult.Cancel
                             ' Cancel in the edit dialog drops the entry from the playlist.
-                            LBP.Items.RemoveAt([IN])
+                            LBP.Items.RemoveAt(n)
                             ' The counter steps back so the item that moved into this slot is
                             ' checked on the next pass.
-                            [IN] -= 1
+                            n -= 1
 
 
                         Case Windows.Forms.DialogResult.Abort
@@ -306,7 +306,7 @@ Partial Public Class FrmPLayer
     End Property
 
     Private Sub mnExtra_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnExtra.Popup
-        ' mnBewS_Click indexes with SelectedIndex, so editing is only offered when something is
+        ' mnEBewS_Click indexes with SelectedIndex, so editing is only offered when something is
         ' selected.
         If Me.LBP.SelectedIndex = -1 Then
             Me.mnEBewS.Enabled = False
@@ -315,7 +315,7 @@ Partial Public Class FrmPLayer
         End If
     End Sub
 
-    Private Sub mnBewS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnEBewS.Click
+    Private Sub mnEBewS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnEBewS.Click
         Dim SIn As Integer = Me.LBP.SelectedIndex
         Dim item As New FrmVeranderItem()
         best = LBP.GetItemText(Me.LBP.Items(SIn))
@@ -448,11 +448,11 @@ Partial Public Class FrmPLayer
 
         ' Topmost comes back from Systeem.ba. Image 5 is the pushed look and 4 the normal one.
         Me.TopMost = Systeem.ba
-        Me.TBB5.Pushed = Systeem.ba
+        Me.TBBBovenaan.Pushed = Systeem.ba
         If Systeem.ba = True Then
-            Me.TBB5.ImageIndex = 5
+            Me.TBBBovenaan.ImageIndex = 5
         Else
-            Me.TBB5.ImageIndex = 4
+            Me.TBBBovenaan.ImageIndex = 4
         End If
     End Sub
 
@@ -551,7 +551,7 @@ Partial Public Class FrmPLayer
         ' An empty string means no URL was entered.
         If url <> "" Then
             TxtOpen.Text = url
-            Openen_Click(New Object, New EventArgs)
+            knpOpen_Click(New Object, New EventArgs)
         End If
     End Sub
 

@@ -39,16 +39,16 @@ Partial Public Class FrmPLayer
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
     Friend WithEvents LblNummer As System.Windows.Forms.Label
     Friend WithEvents ctmNicon As System.Windows.Forms.ContextMenu
-    Friend WithEvents TBB5 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents TBBBovenaan As System.Windows.Forms.ToolBarButton
     Friend WithEvents ctmNvw As System.Windows.Forms.MenuItem
-    Friend WithEvents TBB4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents TBBStop As System.Windows.Forms.ToolBarButton
     Friend WithEvents ctmNAfspelen As System.Windows.Forms.MenuItem
     Friend WithEvents ctmnNBar0001 As System.Windows.Forms.MenuItem
-    Friend WithEvents TBB3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents TBBPauze As System.Windows.Forms.ToolBarButton
     Friend WithEvents mnEBar As System.Windows.Forms.MenuItem
     Friend WithEvents ctmNPauze As System.Windows.Forms.MenuItem
     Friend WithEvents ctmNstop As System.Windows.Forms.MenuItem
-    Friend WithEvents TBB2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents TBBAfspelen As System.Windows.Forms.ToolBarButton
     Friend WithEvents MnHelp As System.Windows.Forms.MenuItem
     Friend WithEvents TBSep1 As System.Windows.Forms.ToolBarButton
     Friend WithEvents mnEInfo As System.Windows.Forms.MenuItem
@@ -61,7 +61,7 @@ Partial Public Class FrmPLayer
     Friend WithEvents mnHOver As System.Windows.Forms.MenuItem
     Friend WithEvents mnHBar0001 As System.Windows.Forms.MenuItem
     Friend WithEvents ctmBarO001 As System.Windows.Forms.MenuItem
-    Friend WithEvents TBB1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents TBBOpen As System.Windows.Forms.ToolBarButton
     Friend WithEvents mnMicroSE As System.Windows.Forms.MenuItem
     Friend WithEvents ctmnAfsluiten As System.Windows.Forms.MenuItem
     Friend WithEvents TBSep3 As System.Windows.Forms.ToolBarButton
@@ -131,7 +131,7 @@ Partial Public Class FrmPLayer
     Friend WithEvents lblTijd As System.Windows.Forms.Label
     Friend WithEvents mnBalkje As System.Windows.Forms.MenuItem
     Friend WithEvents mnWBar001 As System.Windows.Forms.MenuItem
-    Friend WithEvents TBB6 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents TBBKleinVenster As System.Windows.Forms.ToolBarButton
     Friend WithEvents MnBInstel As System.Windows.Forms.MenuItem
     Friend WithEvents mnEBewS As System.Windows.Forms.MenuItem
     Friend WithEvents ctmURLOpenen As System.Windows.Forms.MenuItem

@@ -34,10 +34,10 @@ Module Systeem
     ''' Main locks it with EersteKopie, and this module field keeps it for the life of the process, so
     ''' a second copy finds it already locked. Another user's file can't be opened, so each user has one.
     ''' </summary>
-    Private mtx As New IO.FileStream(IO.Path.Combine(IO.Path.GetTempPath(), "TalsaTo-" & Environment.UserName), IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite)
+    Private slot As New IO.FileStream(IO.Path.Combine(IO.Path.GetTempPath(), "TalsaTo-" & Environment.UserName), IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite)
     Private Function EersteKopie() As Boolean
         Try
-            mtx.Lock(0, 1)
+            slot.Lock(0, 1)
             Return True
         Catch ex As IO.IOException
             Return False
@@ -103,7 +103,7 @@ Module Systeem
         Return False
     End Function
     Public Function LCAnders() As Boolean
-        Dim lgl_fallback As Boolean = False
+        Dim anders As Boolean = False
         Try
             Dim cmd As String = LCase(Environment.GetCommandLineArgs()(1))
             Dim tw As String
@@ -118,13 +118,13 @@ Module Systeem
                         tw = ""
                     Finally
                         If tw <> "" Then
-                            lgl_fallback = True
+                            anders = True
                         End If
                     End Try
                 Case Else
-                    lgl_fallback = True
+                    anders = True
             End Select
-            Return lgl_fallback
+            Return anders
         Catch
         End Try
     End Function

@@ -1,5 +1,5 @@
 Module winver
-    Public Function g(Optional ByVal buildnummer As Boolean = False, Optional ByVal alleenversie As Boolean = False) As String
+    Public Function WindowsVersie(Optional ByVal buildnummer As Boolean = False, Optional ByVal alleenversie As Boolean = False) As String
         Dim win As String
         ' Major and minor only, e.g. "5.1" on XP or "4.10" on 98 (its minor number is 10).
         ' alleenversie returns just this.

@@ -44,7 +44,7 @@ Public Class InstellingenTests
         Dim speler As FrmPLayer = NieuweSpeler()
         OpUI(Sub()
                  speler.TxtOpen.Text = mp3
-                 Roep(speler, "Openen_Click", speler.knpOpen, EventArgs.Empty)
+                 Roep(speler, "knpOpen_Click", speler.knpOpen, EventArgs.Empty)
                  speler.mnWEWB.PerformClick()
              End Sub)
         Dim kp As FrmKPlayer = Systeem.frewb
@@ -127,14 +127,14 @@ Public Class InstellingenTests
         Schrijf(regtypes.LocalMachine, Systeem.msepl, "vw", "True")
         Dim speler As FrmPLayer = NieuweSpeler()
         OpUI(Sub()
-                 speler.TBB5.Pushed = True
-                 Roep(speler, "TB_ButtonClick", speler.TB, New ToolBarButtonClickEventArgs(speler.TBB5))
+                 speler.TBBBovenaan.Pushed = True
+                 Roep(speler, "TB_ButtonClick", speler.TB, New ToolBarButtonClickEventArgs(speler.TBBBovenaan))
                  Assert.True(speler.TopMost AndAlso Systeem.ba)
-                 Assert.Equal(5, speler.TBB5.ImageIndex)
-                 speler.TBB5.Pushed = False
-                 Roep(speler, "TB_ButtonClick", speler.TB, New ToolBarButtonClickEventArgs(speler.TBB5))
+                 Assert.Equal(5, speler.TBBBovenaan.ImageIndex)
+                 speler.TBBBovenaan.Pushed = False
+                 Roep(speler, "TB_ButtonClick", speler.TB, New ToolBarButtonClickEventArgs(speler.TBBBovenaan))
                  Assert.False(speler.TopMost OrElse Systeem.ba)
-                 Assert.Equal(4, speler.TBB5.ImageIndex)
+                 Assert.Equal(4, speler.TBBBovenaan.ImageIndex)
              End Sub)
 
         ' The bar shows the full name at full height, the short one with the explorer hidden.
@@ -170,7 +170,7 @@ Public Class InstellingenTests
                  speler.LBP.SelectedIndex = 0
                  Roep(speler, "LBP_DoubleClick", speler.LBP, EventArgs.Empty)
              End Sub)
-        Assert.True(Wacht(Function() speler.wmp.playState = WMPLib.WMPPlayState.wmppsPlaying AndAlso speler.TBB3.Visible))
+        Assert.True(Wacht(Function() speler.wmp.playState = WMPLib.WMPPlayState.wmppsPlaying AndAlso speler.TBBPauze.Visible))
         Assert.True(OpUI(Function() speler.nicon.Visible))
         Assert.True(Wacht(Function() speler.nicon.Text = "BeldeRex Player.RENVOBEX" & vbNewLine & "Een nummer met een lange titel - A..."))
 
@@ -184,7 +184,7 @@ Public Class InstellingenTests
         OpUI(Sub() Roep(speler, "ctmNicon_Popup", menu, EventArgs.Empty))
         Assert.True(OpUI(Function() speler.ctmNPauze.Visible AndAlso Not speler.ctmNAfspelen.Visible AndAlso speler.ctmNvw.Text = "&Venster verbergen"))
         Kies(speler.ctmNPauze)
-        Assert.True(Wacht(Function() speler.wmp.playState = WMPLib.WMPPlayState.wmppsPaused AndAlso speler.TBB2.Visible))
+        Assert.True(Wacht(Function() speler.wmp.playState = WMPLib.WMPPlayState.wmppsPaused AndAlso speler.TBBAfspelen.Visible))
         Kies(speler.ctmNAfspelen)
         Assert.True(Wacht(Function() speler.wmp.playState = WMPLib.WMPPlayState.wmppsPlaying))
         Kies(speler.ctmNstop)

@@ -163,7 +163,7 @@ Public Class OpdrachtregelTests
         Dim nummer As String = Muziek & "Artiest\0Titel\0\0\0"
         Open(speler, a)
         Assert.True(Wacht(Function() Regels(log).LastOrDefault() = nummer))
-        OpUI(Sub() Roep(speler, "TB_ButtonClick", speler.TB, New ToolBarButtonClickEventArgs(speler.TBB4)))
+        OpUI(Sub() Roep(speler, "TB_ButtonClick", speler.TB, New ToolBarButtonClickEventArgs(speler.TBBStop)))
         Assert.True(Wacht(Function() Regels(log).LastOrDefault() = Gewist))
 
         ' Without an artist the text is cleared, not sent half.

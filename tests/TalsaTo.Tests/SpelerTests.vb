@@ -227,13 +227,13 @@ Public Class SpelerTests
             speler.MnBOpenen.PerformClick()
         End Sub)
         Dim staat = Function() OpUI(Function() speler.wmp.playState)
-        Knop(speler, speler.TBB3)
+        Knop(speler, speler.TBBPauze)
         Assert.Equal(Pauze, staat())
-        Knop(speler, speler.TBB2)
+        Knop(speler, speler.TBBAfspelen)
         Assert.Equal(Speelt, staat())
-        Knop(speler, speler.TBB4)
+        Knop(speler, speler.TBBStop)
         Assert.Equal(Gestopt, staat())
-        Assert.True(Wacht(Function() speler.TBB2.Visible AndAlso Not speler.TBB4.Enabled AndAlso speler.lblTijd.Text = "00:00"))
+        Assert.True(Wacht(Function() speler.TBBAfspelen.Visible AndAlso Not speler.TBBStop.Enabled AndAlso speler.lblTijd.Text = "00:00"))
 
         ' The tray menu does the same.
         OpUI(Sub() speler.ctmNAfspelen.PerformClick())

@@ -33,6 +33,6 @@ Public Class StartTests
         Systeem.frepl.BeginInvoke(New Action(AddressOf Systeem.frepl.Close))
         Assert.True(main.Join(20000))
         Assert.Equal(Systeem.tl.Waarde("wafs", "%p", "BeldeRex Player.RENVOBEX"), vraag(0))
-        CType(GetType(Systeem).GetField("mtx", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), FileStream).Unlock(0, 1)
+        CType(GetType(Systeem).GetField("slot", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), FileStream).Unlock(0, 1)
     End Sub
 End Class

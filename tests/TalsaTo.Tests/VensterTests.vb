@@ -299,7 +299,7 @@ Public Class VensterTests
     Public Sub Klein_venster_bedient_de_speler_en_gaat_terug()
         Dim s As FrmPLayer = SpelerMetNummer(200)
         OpUI(Sub() Systeem.ba = False)
-        Knop(s, s.TBB6)
+        Knop(s, s.TBBKleinVenster)
         Dim mini As FrmMiniPlayer = OpUI(Function() CType(Veld(s, "frMP"), FrmMiniPlayer))
         Dim klik = Sub(knop As ToolBarButton) OpUI(Sub() Roep(mini, "tbspeler_ButtonClick", mini.tbspeler, New ToolBarButtonClickEventArgs(knop)))
         Assert.True(Wacht(Function() mini.Visible AndAlso Not s.Visible AndAlso mini.lblNummer.Text.StartsWith("Proeftitel - Proefartiest")))
@@ -339,7 +339,7 @@ Public Class VensterTests
         OpUI(Sub()
                  Assert.True(mini.IsDisposed)
                  Assert.True(s.Visible)
-                 Assert.True(s.TopMost AndAlso s.TBB5.Pushed)
+                 Assert.True(s.TopMost AndAlso s.TBBBovenaan.Pushed)
              End Sub)
         OpUI(Sub() Systeem.ba = False)
     End Sub
