@@ -105,11 +105,7 @@ Partial Public Class FrmBlader
 
     Private Sub bb_GeselecteerdItem(ByVal item As String) Handles bb.GeselecteerdItem
 
-        If Not IO.Directory.Exists(item) Then
-            txtOpen.Text = item
-        Else
-            txtOpen.Text = item
-        End If
+        txtOpen.Text = item
 
     End Sub
 

@@ -18,7 +18,6 @@ Public Class FrmInstel
     Private Sub FrmInstel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         If Not balkje Then Exit Sub
         Dim GBrush As New LinearGradientBrush(Me.ClientRectangle, Color.Gold, Color.Black, LinearGradientMode.Vertical)
-        Dim rec As New Rectangle
         Dim lettertype As New Font("Verdana", 10, FontStyle.Bold)
         With e.Graphics
             .FillRectangle(GBrush, New Rectangle(0, 0, 25, Me.ClientSize.Height))

@@ -146,8 +146,6 @@ Partial Public Class FrmMiniPlayer
     End Sub
 
     Friend Sub ZetTaal()
-        Dim c As String = "&"
-        Dim p As String = "..."
         With tl
             TBBAfspelen.ToolTipText = tl.Waarde("afsp")
             TBBPauze.ToolTipText = tl.Waarde("pauze")
@@ -159,7 +157,7 @@ Partial Public Class FrmMiniPlayer
             TBBVorige.ToolTipText = .Waarde("vorg")
             TBBVolgende.ToolTipText = .Waarde("volg")
             ckbVideo.Text = .Waarde("vid")
-            Me.Text = "BeldeRex Player.RENVOBEX " & "(" & .Waarde("min") & ")"
+            Me.Text = "BeldeRex Player.RENVOBEX (" & .Waarde("min") & ")"
         End With
     End Sub
 

@@ -14,9 +14,8 @@ Partial Public Class FrmPLayer
             Controls.Add(wmp)
             wmp.Visible = False
             wmp.enableContextMenu = False
-            ' This is Integer.MaxValue. Every setting shares one Try, so an exception here skips
-            ' all the settings after it.
-            wmp.settings.volume = 2147483647
+            ' Every setting shares one Try, so an exception here skips all the settings after it.
+            wmp.settings.volume = Integer.MaxValue
             wmp.settings.autoStart = True
             wmp.settings.enableErrorDialogs = False
             wmp.uiMode = "none"
@@ -179,7 +178,7 @@ Partial Public Class FrmPLayer
                 ' loop repeats until the index differs from the current one. With a single item,
                 ' the same index is accepted so the loop can end.
                 Do
-                    Wi = (Int((LBP.Items.Count * Rnd())))
+                    Wi = Int(LBP.Items.Count * Rnd())
                 Loop Until Wi <> SinPL Or LBP.Items.Count = 1
                 LBP.SelectedIndex = Wi
             End If

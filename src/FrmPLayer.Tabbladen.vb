@@ -15,10 +15,9 @@ Partial Public Class FrmPLayer
         anders = Systeem.LCAnders ' Wordt gebruikt met navegeren - zie tab 14 - vorig nummer
         laadcd() 'CDrom speler bepaling
         If anders = True Then
-            Dim temppath, tst As String
+            Dim lijstExt, tst As String
             Dim args() As String
             args = System.Environment.GetCommandLineArgs
-            Dim a As Integer = args.Length - 1
             ' args(0) is the executable path, so args(1) is the first real argument. "/cd" takes
             ' the drive from args(2).
             If LCase(args(1)) = "/cd" Then
@@ -28,9 +27,9 @@ Partial Public Class FrmPLayer
             End If
             ' Only the extension is checked. For example, "C:\a\lijst.msepl" gives "msepl" from
             ' the last 5 characters, and "x.mp3" gives "mp3" from the last 3.
-            temppath = LCase(Microsoft.VisualBasic.Right(args(1), 5))
+            lijstExt = LCase(Microsoft.VisualBasic.Right(args(1), 5))
             tst = LCase(Microsoft.VisualBasic.Right(args(1), 3))
-            If temppath = "msepl" Or tst = "wma" Or tst = "mp3" Or tst = "mid" Or tst = "wav" Then
+            If lijstExt = "msepl" Or tst = "wma" Or tst = "mp3" Or tst = "mid" Or tst = "wav" Then
                 LaadSpeellijst()
                 TCVerkenCD.SelectedIndex = 2
                 ' startplaylist reads TBPLPL.Pushed into Playlist and needs a selected entry, so

@@ -154,7 +154,6 @@ Partial Public Class FrmPLayer
         If Not balkje Then Exit Sub
         Dim gr As Graphics = e.Graphics
         Dim BrSprite As New LinearGradientBrush(Me.ClientRectangle, Color.Gold, Color.Black, LinearGradientMode.Vertical)
-        Dim mijn_rec As New Rectangle
         gr.FillRectangle(BrSprite, New Rectangle(0, 0, 25, ClientSize.Height))
         ' The origin sits 2 pixels from the left and 10 above the bottom. The 270 degree rotation
         ' then makes the text run upward along the bar.
@@ -169,7 +168,6 @@ Partial Public Class FrmPLayer
         End If
         lettertype.Dispose()
         BrSprite.Dispose()
-        gr = Nothing
     End Sub
 
     Private Sub Nicon_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles nicon.DoubleClick
@@ -242,8 +240,8 @@ Partial Public Class FrmPLayer
     Private ReadOnly Property Grootte() As Integer
         Get
             Dim h As Integer = Me.Height
-            If h = CInt(Grootte1) Then Return 1
-            If h = CInt(Grootte2) Then Return 2
+            If h = Grootte1 Then Return 1
+            If h = Grootte2 Then Return 2
         End Get
     End Property
 #Region " Extra "
@@ -374,14 +372,14 @@ Partial Public Class FrmPLayer
             If Systeem.vw = False Then
                 TCVerkenCD.Visible = True
             Else
-                Me.Height = CInt(Grootte2)
+                Me.Height = Grootte2
             End If
 
         Else
             If Systeem.vw = False Then
                 TCVerkenCD.Visible = False
             Else
-                Me.Height = CInt(Grootte1)
+                Me.Height = Grootte1
             End If
         End If
         ' The explorer menu and toolbar buttons only work while the panel sits inside the main

@@ -2,7 +2,7 @@ Option Strict Off
 Imports BeldeRex
 Imports Microsoft.VisualBasic.Compatibility
 Imports System.Threading
-Imports microsoft.win32
+Imports Microsoft.Win32
 Partial Public Class FrmPLayer
     Inherits System.Windows.Forms.Form
 

@@ -124,7 +124,7 @@ Public Class FrmVC
 
     Private Sub PcBMute_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PcBMute.Click
         If stil Then
-            stil = Not True
+            stil = False
         Else
             stil = True
         End If

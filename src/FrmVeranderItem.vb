@@ -44,14 +44,14 @@ Public Class FrmVeranderItem
         ' The button is enabled only while the text names an existing file with an accepted
         ' extension.
         If Not Controleer(best) Then
-            knpWijzig.Enabled = Not True
+            knpWijzig.Enabled = False
         Else
             knpWijzig.Enabled = True
         End If
     End Sub
     'De taal ingeven.
     Public Sub ZetTaal()
-        Dim s As String = "&", p As String = "..."
+        Dim p As String = "..."
         With Systeem.tl
             Me.Text = .Waarde("wzg") & p
             knpWijzig.Text = .Waarde("wzg")

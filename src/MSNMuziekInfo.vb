@@ -13,8 +13,7 @@ Public Class MSNMuziekInfo
     ''' </summary>
     Public Function VarPtr(ByVal o As Object, ByRef h As System.Runtime.InteropServices.GCHandle) As IntPtr
         h = System.Runtime.InteropServices.GCHandle.Alloc(o, Runtime.InteropServices.GCHandleType.Pinned)
-        Dim rv As IntPtr = h.AddrOfPinnedObject
-        Return rv
+        Return h.AddrOfPinnedObject
     End Function
     Public Sub wisMuziekInfo()
         ' Empty fields with the show flag off clear the displayed track.
@@ -25,7 +24,6 @@ Public Class MSNMuziekInfo
     End Sub
     Private Sub StuurInfo(ByRef r_sArtiest As String, ByRef r_sTitel As String, ByRef r_sAlbum As String, Optional ByRef r_sWMContentID As String = Nothing, Optional ByRef r_sFormat As String = "{0} - {1}", Optional ByRef r_bShow As Boolean = True)
         Dim hwndMsgrUIManager As IntPtr
-        Dim hwndWMP As IntPtr
         Dim cds As COPYDATASTRUCT
         Dim str As String
         Dim hStr, hCds As System.Runtime.InteropServices.GCHandle

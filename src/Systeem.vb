@@ -207,7 +207,6 @@ Module Systeem
         Dim minuten As Double = CLng(tijd) \ 60
         Dim secs As Double = tijd - (minuten * 60)
         secs = Math.Round(secs, 0)
-        Dim uitvoer As String = Format(minuten, "00") & ":" & Format(secs, "00")
-        Return uitvoer
+        Return Format(minuten, "00") & ":" & Format(secs, "00")
     End Function
 End Module
