@@ -2,8 +2,7 @@ Imports System.Reflection
 Imports WMPLib
 Partial Public Class FrmPLayer
     Inherits System.Windows.Forms.Form
-#Region " Windows Form Designer generated code "
-    ' Declare variables
+#Region " Formulier, verkenner, CD en systeemvak "
 
     Private Sub FrmPLayer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Maak wgp aan

@@ -579,7 +579,7 @@ Partial Public Class FrmPLayer
         End Try
     End Sub
 
-#Region " Herdoopt "
+#Region " Balkje en tijd "
     Private Sub mnBalkje_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnBalkje.Click
         If mnBalkje.Checked Then
             balkje = False

@@ -1,7 +1,7 @@
 Imports BeldeRex.Register
 
 ''' <summary>
-''' Jobs 20 to 25: the external toolbar, always on top and the bar, the tray icon, the settings,
+''' The external toolbar, always on top and the bar, the tray icon, the settings,
 ''' the about dialog and closing.
 ''' </summary>
 Public Class InstellingenTests

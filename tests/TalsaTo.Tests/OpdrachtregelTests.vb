@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 2 to 6 and 26: the command line (/instal, /delete, /taal, files and lists, /cd) run as the
+''' The command line (/instal, /delete, /taal, files and lists, /cd) run as the
 ''' program's own process, each with a registry folder of its own, and the Messenger text.
 ''' </summary>
 Public Class OpdrachtregelTests

@@ -1,7 +1,7 @@
 Imports WMPLib
 
 ''' <summary>
-''' Jobs 7 to 12: opening files and addresses, playing, the explorer and playlist tabs and the
+''' Opening files and addresses, playing, the explorer and playlist tabs and the
 ''' playlist check.
 ''' </summary>
 Public Class SpelerTests
@@ -24,8 +24,6 @@ Public Class SpelerTests
         Opruimen()
         If fout IsNot Nothing Then Throw New Exception("Answering a dialog failed", fout)
     End Sub
-
-    ' ---- job 7 ----
 
     <Fact>
     Public Sub Bladeren_opent_een_audiobestand_uit_een_map_en_een_onbekend_type_geeft_een_fout()
@@ -116,8 +114,6 @@ Public Class SpelerTests
         Assert.Equal(Path.GetPathRoot(map), pad)
     End Sub
 
-
-    ' ---- job 8 ----
 
     <Fact>
     Public Sub URL_openen_bewaart_de_geschiedenis_en_speelt_het_adres()
@@ -216,8 +212,6 @@ Public Class SpelerTests
                 "False False True False"}, stappen.ToArray())
     End Sub
 
-    ' ---- job 9 ----
-
     <Fact>
     Public Sub Afspelen_pauze_stop_zoekbalk_en_tijd_met_dubbelklik()
         Dim speler As FrmPLayer = NieuweSpeler()
@@ -257,8 +251,6 @@ Public Class SpelerTests
         OpUI(Sub() Roep(speler, "lblTijd_MouseDown", speler.lblTijd, dubbel))
         Assert.True(Wacht(Function() speler.lblTijd.Text = "00:12"))
     End Sub
-
-    ' ---- job 10 ----
 
     <Fact>
     Public Sub Verkenner_toont_de_audiobestanden_opent_stapt_en_gaat_zelf_door()
@@ -307,8 +299,6 @@ Public Class SpelerTests
         Knop(speler, speler.TBBVolgende)
         Assert.Equal(a, url())
     End Sub
-
-    ' ---- job 11 ----
 
     <Fact>
     Public Sub Playlist_knoppen_voegen_toe_verplaatsen_bewaren_en_openen()
@@ -440,8 +430,6 @@ Public Class SpelerTests
         Assert.True(Wacht(Function() speler.wmp.URL = kort AndAlso speler.wmp.playState = Speelt AndAlso speler.LBP.SelectedIndex = 0))
         Assert.Equal(Systeem.tl.Waarde("gbng", "%nl", vbCrLf), vraag(0))
     End Sub
-
-    ' ---- job 12 ----
 
     <Fact>
     Public Sub Controleer_playlist_wijzigt_laat_vallen_of_stopt_en_bewerk_geselecteerd()

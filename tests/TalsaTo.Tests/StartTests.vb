@@ -1,7 +1,7 @@
 Imports System.Threading
 
 ''' <summary>
-''' Jobs 1 to 6: the start, the command line and the language file.
+''' The start, the command line and the language file.
 ''' </summary>
 Public Class StartTests
     Implements IDisposable

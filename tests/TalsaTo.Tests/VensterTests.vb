@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 13 to 19: the CD tab, the volume, seek and info windows, the video window, the explorer
+''' The CD tab, the volume, seek and info windows, the video window, the explorer
 ''' tabs and the mini player.
 ''' </summary>
 Public Class VensterTests
